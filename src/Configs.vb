@@ -76,6 +76,7 @@ Public Class Configs
                 Resps = Resps.Substring(1)
             End If
             Resps = Tela.ID & Resps
+            Resps = Cryptos(Resps)
             My.Computer.FileSystem.WriteAllText(Tela.Diretorio & "\Bibliotecas\" & "configuracoes.dad", Resps, False)
             Try
                 Dim bmap As New Bitmap(PictureBox1.Image)

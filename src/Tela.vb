@@ -7,6 +7,8 @@ Public Class Tela
     Public Nascimento As String = ""
     Public Sexo As String = ""
     Public Interesses As String = ""
+    Public Senha As String = ""
+    Public Bloqueios As String = ""
     Dim Foto As Image
     Public Idade As Integer = 0
     Public Diretorio As String = Application.StartupPath
@@ -44,13 +46,15 @@ Public Class Tela
         If My.Computer.FileSystem.FileExists(Diretorio + "\Bibliotecas\configuracoes.dad") Then
             Dim DadosConf As String = My.Computer.FileSystem.ReadAllText(Diretorio + "\Bibliotecas\configuracoes.dad")
             DadosConf = Configs.DeCryptos(DadosConf)
-            Dim DC() As String = Split(DadosConf, "||", 6)
+            Dim DC() As String = Split(DadosConf, "||", 8)
             ID = DC(0)
             Nome = DC(1)
             Email = DC(2)
             Nascimento = DC(3)
             Sexo = DC(4)
             Interesses = DC(5)
+            If DC.Count() > 6 Then Senha = DC(6)
+            If DC.Count() > 7 Then Bloqueios = DC(7)
             Idade = Me.Calcula_Idade(Nascimento)
         Else
             MsgBox("Para conseguir acessar as Salas é necessário definir as configurações", MsgBoxStyle.DefaultButton2, "OPS!!!")
@@ -542,6 +546,29 @@ Public Class Tela
         End If
 
     End Sub
+    Sub EnviarMensOFF(ByVal Titulo As String, ByVal Mensagem As String, ByVal Destino As String)
+        Dim PostData As String = "ID=" & ID.ToString() & "&Destino=" & Destino & "&Titulo=" & Titulo & "&Mensagem=" & Mensagem & "&CSE=" & CodCon.ToString()
+        Dim EnMO As String = wc.PostDadosWeb("http://chatserver.example/EnviaMensOFF.php", PostData)
+        If EnMO = "OK" Then
+            MessageBox.Show("Sua mensagem foi enviada com Sucesso", "Mensagem enviada", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show(EnMO, "ERRO")
+        End If
+    End Sub
+    Sub DeletarMensOFF(ByVal MensID As String, ByVal Destino As String)
+        Dim PostData As String = "ID=" & ID.ToString() & "&MensID=" & MensID & "&Destino=" & Destino
+        Dim DelMO As String = wc.PostDadosWeb("http://chatserver.example/DeletaMensOFF.php", PostData)
+        If DelMO = "OK" Then
+            MessageBox.Show("Mensagem apagada com Sucesso", "Mensagem apagada")
+        Else
+            MessageBox.Show(DelMO, "ERRO")
+        End If
+    End Sub
+    Sub AtualizaUsuMensOFF()
+        Dim PostData As String = "ID=" & ID.ToString() & "&Bloqueios=" & Bloqueios
+        Dim UsuMO As String = wc.PostDadosWeb("http://chatserver.example/UsuMensOFF.php", PostData)
+        UOnline.Document.GetElementById("MensOFF").InnerHtml = UsuMO
+    End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex = 1 And (UConectados.Count() = 0 Or EstadoCon = "Desconectado") Then
@@ -585,13 +612,15 @@ Public Class Tela
         If dadosNascon.Length > 60 And dadosNascon.Contains("051") Then
             My.Computer.FileSystem.WriteAllText(Diretorio + "\Bibliotecas\configuracoes.dad", dadosNascon, False)
             dadosNascon = Configs.DeCryptos(dadosNascon)
-            Dim DC() As String = Split(dadosNascon, "||", 6)
+            Dim DC() As String = Split(dadosNascon, "||", 8)
             ID = DC(0)
             Nome = DC(1)
             Email = DC(2)
             Nascimento = DC(3)
             Sexo = DC(4)
             Interesses = DC(5)
+            If DC.Count() > 6 Then Senha = DC(6)
+            If DC.Count() > 7 Then Bloqueios = DC(7)
             Idade = Me.Calcula_Idade(Nascimento)
             If My.Computer.FileSystem.FileExists(Diretorio + "\Bibliotecas\" + ID.ToString() + ".jpg") Then
                 My.Computer.FileSystem.DeleteFile(Diretorio + "\Bibliotecas\" + ID.ToString() + ".jpg")
