@@ -1,0 +1,80 @@
+' Test helper: runs each test body on one Windows Forms thread, where the program's default
+' forms live, and answers every message box the code shows, keeping its caption and text.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module Ui
+    Public ReadOnly Mensagens As New List(Of String)
+    Private Alvo As Control
+
+    Friend ReadOnly Property Forms As WindowsMulti1.My.MyProject.MyForms
+        Get
+            Return WindowsMulti1.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' The test host is not the program's own exe, so Tela is pointed at the build's folder.
+    Public ReadOnly Diretorio As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+    Public ReadOnly Biblioteca As String = Path.Combine(Diretorio, "Bibliotecas")
+
+    ' Starts a test as a fresh start of the program: no configuration and new forms.
+    Sub Limpar()
+        Run(Sub()
+                If File.Exists(Path.Combine(Biblioteca, "configuracoes.dad")) Then File.Delete(Path.Combine(Biblioteca, "configuracoes.dad"))
+                Forms.Configs = Nothing
+                Forms.Tela = Nothing
+                Forms.Tela.Diretorio = Diretorio
+            End Sub)
+    End Sub
+
+    Sub Run(ByVal acao As Action)
+        If Alvo Is Nothing Then Iniciar()
+        Dim erro As Exception = Nothing
+        Alvo.Invoke(Sub()
+                        Mensagens.Clear()
+                        Try
+                            acao()
+                        Catch ex As Exception
+                            erro = ex
+                        End Try
+                    End Sub)
+        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
+    End Sub
+
+    ' Waits on the UI thread, keeping its messages flowing, until the condition holds.
+    Sub Esperar(ByVal condicao As Func(Of Boolean), Optional ByVal segundos As Integer = 15)
+        Dim limite As Date = Date.Now.AddSeconds(segundos)
+        Do Until condicao() OrElse Date.Now > limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Private Sub Iniciar()
+        Dim pronto As New Threading.ManualResetEvent(False)
+        Dim t As New Threading.Thread(Sub()
+                                          Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+                                          Alvo = New Control()
+                                          Alvo.CreateControl()
+                                          Dim h = Alvo.Handle
+                                          Dim relogio As New Timer With {.Interval = 50}
+                                          AddHandler relogio.Tick, AddressOf FecharMensagens
+                                          relogio.Start()
+                                          pronto.Set()
+                                          Application.Run()
+                                      End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.Start()
+        pronto.WaitOne()
+    End Sub
+
+    Private Sub FecharMensagens(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If campo IsNot Nothing AndAlso f.Visible Then
+                Mensagens.Add(f.Text & "|" & campo.GetValue(f))
+                f.Close()
+            End If
+        Next
+    End Sub
+End Module
