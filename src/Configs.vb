@@ -80,7 +80,9 @@ Public Class Configs
             My.Computer.FileSystem.WriteAllText(Tela.Diretorio & "\Bibliotecas\" & "configuracoes.dad", Resps, False)
             Try
                 Dim bmap As New Bitmap(PictureBox1.Image)
-                bmap.Save(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                Using foto As New IO.FileStream(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", IO.FileMode.Create)
+                    bmap.Save(foto, System.Drawing.Imaging.ImageFormat.Jpeg)
+                End Using
                 My.Computer.Network.UploadFile(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", "http://servidor.example/UploadFotoMChat.php")
             Catch ex As Exception
                 MessageBox.Show("Falha ao tentar enviar a sua foto" & vbCrLf & "Favor tentar mais tarde", "ERRO")
@@ -89,7 +91,9 @@ Public Class Configs
             If CadAlt - Int(CadAlt) > 0 Then
                 Try
                     Dim bmap As New Bitmap(PictureBox1.Image)
-                    bmap.Save(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    Using foto As New IO.FileStream(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", IO.FileMode.Create)
+                        bmap.Save(foto, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    End Using
                     My.Computer.Network.UploadFile(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", "http://servidor.example/UploadFotoMChat.php")
                 Catch ex As Exception
                     MessageBox.Show("Falha ao tentar enviar a sua foto" & vbCrLf & "Favor tentar mais tarde", "ERRO")

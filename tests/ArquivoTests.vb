@@ -28,7 +28,7 @@ Public Class ArquivoTests
         Run(Sub() Confirmar(Forms.Tela.ImportarFileDialog1, origem))
         Assert.Contains("Falha|Arquivo com dados Invalidos ou Corrompido", Mensagens)
         Assert.False(File.Exists(Config))
-        Assert.Equal(0, Forms.Tela.ID)
+        Assert.Equal(0, Ler(Function() Forms.Tela.ID))
     End Sub
 
     <Fact>
@@ -45,5 +45,21 @@ Public Class ArquivoTests
         Assert.Equal("Sério%%", t.Interesses)
         Assert.Equal("segredo", t.Senha)
         Assert.Equal("'3','4'", t.Bloqueios)
+    End Sub
+    <Fact>
+    Public Sub ImportarArquivoLeOsCamposEBaixaAFoto()
+        Dim email As String = "", senha As String = ""
+        Dim id As String = NovaConta("Caio", email, senha)
+        Dim foto As String = Path.Combine(Path.GetTempPath(), id & ".jpg")
+        File.Copy(Path.Combine(Diretorio, "imagens", "branco.jpg"), foto, True)
+        Call New Net.WebClient().UploadFile("http://servidor.example/UploadFotoMChat.php", foto)
+        Dim origem As String = Path.GetTempFileName()
+        Run(Sub()
+                File.WriteAllText(origem, Forms.Configs.Cryptos(id & "||Caio||" & email & "||03/03/1993||Masculino||Amizade%%||" & senha & "||"))
+                Confirmar(Forms.Tela.ImportarFileDialog1, origem)
+            End Sub)
+        Assert.Equal({id, "Caio", senha}, Ler(Function() {Forms.Tela.ID.ToString(), Forms.Tela.Nome, Forms.Tela.Senha}))
+        Assert.Equal(File.ReadAllText(origem), File.ReadAllText(Config))
+        Assert.Equal(File.ReadAllBytes(foto), File.ReadAllBytes(Path.Combine(Biblioteca, id & ".jpg")))
     End Sub
 End Class

@@ -34,4 +34,45 @@ Public Class ConfigsTests
         Assert.True(maior)
         Assert.Single(Mensagens, Function(m) m.Contains("Somente para Maiores de 18 anos"))
     End Sub
+    <Fact>
+    Public Sub RegistraComFotoEDepoisAlteraONome()
+        Dim email As String = Guid.NewGuid().ToString("N") & "@exemplo.com"
+        Dim config As String = Path.Combine(Biblioteca, "configuracoes.dad")
+        Dim id As Integer
+        Run(Sub()
+                Dim c As WindowsMulti1.Configs = Forms.Configs
+                c.Show()
+                c.Nome.Text = "Bia"
+                c.Email.Text = email
+                c.Nascimento.Text = "03/03/1993"
+                ' What Alterar Imagem sets before its file dialog, which the test answers itself.
+                GetType(WindowsMulti1.Configs).GetField("ObjetoS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(c, "Imagem")
+                c.Carregar.FileName = Path.Combine(Diretorio, "imagens", "branco.jpg")
+                GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.Carregar, {New ComponentModel.CancelEventArgs()})
+                c.BotaoGravar.PerformClick()
+                id = Forms.Tela.ID
+            End Sub)
+        Assert.True(id > 0)
+        Assert.Contains(Mensagens, Function(m) m.Contains("Cadastro criado com sucesso: Registro ID: " & id))
+        Dim foto As Byte() = File.ReadAllBytes(Path.Combine(Biblioteca, id & ".jpg"))
+        Assert.Equal(foto, New Net.WebClient().DownloadData("http://chatserver.example/Logados_Fotos/" & id & ".jpg"))
+
+        Dim lida As WindowsMulti1.Tela = Nothing
+        Run(Sub()
+                Forms.Tela = Nothing
+                lida = Forms.Tela
+                lida.Diretorio = Diretorio
+                lida.Show()
+                Forms.Configs.Show()
+                Forms.Configs.Nome.Text = "Beatriz"
+                Forms.Configs.BotaoGravar.PerformClick()
+                lida.Close()
+            End Sub)
+        Assert.Equal(id, lida.ID)
+        Assert.Equal(email, lida.Email)
+        Assert.Contains("Dados Alterados|Dados de Cadastro alterados com Sucesso" & vbCrLf & "OK", Mensagens)
+        Assert.StartsWith(id & "||Beatriz||" & email, Forms.Configs.DeCryptos(File.ReadAllText(config)))
+        Dim senha As String = Log().Last(Function(l) l.StartsWith("Senha enviada para " & email)).Split(" "c).Last()
+        Assert.StartsWith(id & "||Beatriz||", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & email & "&Senha=" & senha))
+    End Sub
 End Class

@@ -26,6 +26,25 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ' The chat server's replacement, which tests/run.sh starts on the port that http_proxy names,
+    ' logs every line to the file that CHATSERVER_LOG names.
+    Friend ReadOnly Web As New WindowsMulti1.Web
+
+    Function Log() As String()
+        Using leitor As New StreamReader(New FileStream(Environment.GetEnvironmentVariable("CHATSERVER_LOG"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return leitor.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        End Using
+    End Function
+
+    ' Registers an account as Configs does and returns its ID and the password the server "mailed".
+    Function NovaConta(ByVal nome As String, ByRef email As String, ByRef senha As String) As String
+        email = Guid.NewGuid().ToString("N") & "@exemplo.com"
+        Dim id As String = Web.PostDadosWeb("http://servidor.example/RegistraMChat.php", "ID=0&Nome=" & nome & "&Email=" & email & "&Nascimento=03/03/1993&Sexo=Feminino&Preferencias=Amizade%%")
+        Dim procurado As String = "Senha enviada para " & email & ": "
+        senha = Log().Last(Function(l) l.StartsWith(procurado)).Substring(procurado.Length)
+        Return id
+    End Function
+
     Sub Run(ByVal acao As Action)
         If Alvo Is Nothing Then Iniciar()
         Dim erro As Exception = Nothing
@@ -37,8 +56,15 @@ Public Module Ui
                             erro = ex
                         End Try
                     End Sub)
-        If erro IsNot Nothing Then Throw New Exception(erro.Message, erro)
+        If erro IsNot Nothing Then Throw New Exception(erro.Message & vbLf & String.Join(vbLf, Log()), erro)
     End Sub
+
+    ' Reads a value on the UI thread, where the program's default forms are.
+    Function Ler(Of T)(ByVal valor As Func(Of T)) As T
+        Dim lido As T
+        Run(Sub() lido = valor())
+        Return lido
+    End Function
 
     ' Waits on the UI thread, keeping its messages flowing, until the condition holds.
     Sub Esperar(ByVal condicao As Func(Of Boolean), Optional ByVal segundos As Integer = 15)
