@@ -56,7 +56,7 @@ Public Module Ui
                             erro = ex
                         End Try
                     End Sub)
-        If erro IsNot Nothing Then Throw New Exception(erro.Message & vbLf & String.Join(vbLf, Log()), erro)
+        If erro IsNot Nothing Then Throw New Exception(erro.ToString() & vbLf & String.Join(vbLf, Log()), erro)
     End Sub
 
     ' Reads a value on the UI thread, where the program's default forms are.
