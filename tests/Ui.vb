@@ -98,7 +98,7 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If campo IsNot Nothing AndAlso f.Visible Then
-                Mensagens.Add(f.Text & "|" & campo.GetValue(f))
+                Mensagens.Add(f.Text & "|" & CStr(campo.GetValue(f)))
                 f.Close()
             End If
         Next

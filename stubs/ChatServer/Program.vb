@@ -30,7 +30,8 @@ Module Program
         Registrar("ChatServer ouvindo em 127.0.0.1:" & porta)
         Do
             Dim cliente As TcpClient = escuta.AcceptTcpClient()
-            Threading.ThreadPool.QueueUserWorkItem(Sub() Atender(cliente))
+            Dim conexao As New Threading.Thread(Sub() Atender(cliente)) With {.IsBackground = True}
+            conexao.Start()
         Loop
     End Sub
 
@@ -41,53 +42,58 @@ Module Program
         End SyncLock
     End Sub
 
+    ' Answers the requests of one connection, kept open as long as the client keeps it.
     Sub Atender(ByVal cliente As TcpClient)
         Try
             Using cliente
                 Dim fluxo As Stream = cliente.GetStream()
                 Dim pedido As Pedido = LerPedido(fluxo)
-                If pedido Is Nothing Then Exit Sub
-                Dim host As String
-                If pedido.Metodo = "CONNECT" Then
-                    host = pedido.Alvo.Split(":"c)(0)
+                Dim tunel As String = Nothing
+                If pedido IsNot Nothing AndAlso pedido.Metodo = "CONNECT" Then
+                    tunel = pedido.Alvo.Split(":"c)(0)
                     Escrever(fluxo, "HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf, Nothing)
                     Dim tls As New Net.Security.SslStream(fluxo)
                     tls.AuthenticateAsServer(Certificado, False, Security.Authentication.SslProtocols.Tls12 Or Security.Authentication.SslProtocols.Tls11 Or Security.Authentication.SslProtocols.Tls, False)
                     fluxo = tls
                     pedido = LerPedido(fluxo)
-                    If pedido Is Nothing Then Exit Sub
-                ElseIf pedido.Alvo.StartsWith("http://") Then
-                    Dim endereco As New Uri(pedido.Alvo)
-                    host = endereco.Host
-                    pedido.Alvo = endereco.PathAndQuery
-                Else
-                    host = pedido.Cabecalhos.Item("host").Split(":"c)(0)
                 End If
-                Dim status As String = "200 OK"
-                Dim tipo As String = "text/html; charset=utf-8"
-                Dim corpo As Byte()
-                If Not Hosts.Contains(host.ToLower()) Then
-                    status = "502 Bad Gateway"
-                    corpo = Encoding.UTF8.GetBytes("Host desconhecido: " & host)
-                Else
-                    Dim resposta As Object
-                    SyncLock Trava
-                        resposta = Responder(pedido)
-                    End SyncLock
-                    If resposta Is Nothing Then
-                        status = "404 Not Found"
-                        corpo = Encoding.UTF8.GetBytes("Não encontrado: " & pedido.Alvo)
-                    ElseIf TypeOf resposta Is Byte() Then
-                        tipo = If(pedido.Alvo.EndsWith(".png"), "image/png", "image/jpeg")
-                        corpo = resposta
-                    Else
-                        corpo = Encoding.UTF8.GetBytes(CStr(resposta))
+                Do While pedido IsNot Nothing
+                    Dim host As String = tunel
+                    If pedido.Alvo.StartsWith("http://") Then
+                        Dim endereco As New Uri(pedido.Alvo)
+                        host = endereco.Host
+                        pedido.Alvo = endereco.PathAndQuery
+                    ElseIf host Is Nothing Then
+                        host = Campo(pedido.Cabecalhos, "host").Split(":"c)(0)
                     End If
-                End If
-                Registrar(pedido.Metodo & " " & host & pedido.Alvo & " -> " & status)
-                Escrever(fluxo, "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & tipo & vbCrLf & "Content-Length: " & corpo.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf, corpo)
-                fluxo.Flush()
+                    Dim status As String = "200 OK"
+                    Dim tipo As String = "text/html; charset=utf-8"
+                    Dim corpo As Byte()
+                    If Not Hosts.Contains(host.ToLower()) Then
+                        status = "502 Bad Gateway"
+                        corpo = Encoding.UTF8.GetBytes("Host desconhecido: " & host)
+                    Else
+                        Dim resposta As Object
+                        SyncLock Trava
+                            resposta = Responder(pedido)
+                        End SyncLock
+                        If resposta Is Nothing Then
+                            status = "404 Not Found"
+                            corpo = Encoding.UTF8.GetBytes("Não encontrado: " & pedido.Alvo)
+                        ElseIf TypeOf resposta Is Byte() Then
+                            tipo = If(pedido.Alvo.EndsWith(".png"), "image/png", "image/jpeg")
+                            corpo = resposta
+                        Else
+                            corpo = Encoding.UTF8.GetBytes(CStr(resposta))
+                        End If
+                    End If
+                    Registrar(pedido.Metodo & " " & host & pedido.Alvo & " -> " & status)
+                    Escrever(fluxo, "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & tipo & vbCrLf & "Content-Length: " & corpo.Length & vbCrLf & vbCrLf, corpo)
+                    pedido = LerPedido(fluxo)
+                Loop
             End Using
+        Catch ex As IOException
+            ' The client closed the connection.
         Catch ex As Exception
             Registrar("Erro: " & ex.Message)
         End Try

@@ -208,14 +208,16 @@ Public Class Motor
     Public Sub GoNavigation(ByVal index As Integer, ByVal relative As Boolean) Implements INavigation.Go
         Throw New NotSupportedException()
     End Sub
-    ' The page is fetched as WebClient fetches, through http_proxy / https_proxy; a failure shows its message.
+    ' The page is fetched as WebClient fetches, through http_proxy / https_proxy; a failure
+    ' shows its message, and an empty address, as the designer sets, goes nowhere.
     Public Sub Go(ByVal url As String) Implements INavigation.Go
+        If url = "" Then Return
         Dim html As String
         Try
             Using cliente As New Net.WebClient With {.Encoding = Text.Encoding.UTF8}
                 html = cliente.DownloadString(url)
             End Using
-        Catch ex As Net.WebException
+        Catch ex As System.Exception
             html = "<html><body>" & Net.WebUtility.HtmlEncode(ex.Message) & "</body></html>"
         End Try
         Carregar(html, url)

@@ -1,0 +1,177 @@
+Public Class TelaTests
+    Private ReadOnly Config As String = Path.Combine(Biblioteca, "configuracoes.dad")
+
+    Public Sub New()
+        Limpar()
+    End Sub
+
+    ' Starts Tela as the program does, with an account in configuracoes.dad.
+    Private Function Abrir(ByVal id As String, ByVal nome As String) As WindowsMulti1.Tela
+        File.WriteAllText(Config, Forms.Configs.Cryptos(id & "||" & nome & "||" & nome & "@exemplo.com||03/03/1993||Feminino||Amizade%%"))
+        Dim t As WindowsMulti1.Tela = Forms.Tela
+        t.Show()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub InicioCarregaAsPaginasOuFechaSemServidor()
+        Dim uonline, mensOff, sala, online As Boolean
+        Dim fechada As Boolean
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir("1", "Ana")
+                uonline = t.UOnline.Document.GetElementById("Uonline") IsNot Nothing
+                mensOff = t.UOnline.Document.GetElementById("MensOFF") IsNot Nothing
+                sala = t.ChatTela.Document.GetElementById("Tela") IsNot Nothing
+                online = t.ChatTela.Document.GetElementById("Online").InnerHtml = "<b>Conectados</b><br>"
+                Limpar()
+                Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+                Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+                Try
+                    t = Abrir("1", "Ana")
+                Finally
+                    Net.WebRequest.DefaultWebProxy = proxy
+                End Try
+                fechada = t.IsDisposed
+            End Sub)
+        Assert.True(uonline And mensOff And sala And online)
+        Assert.Equal({"|Falha de Conexão com a Internet" & vbNewLine & "Verifique sua conexão e tente novamente"}, Mensagens)
+        Assert.True(fechada)
+    End Sub
+
+    <Fact>
+    Public Sub FicarOnlineMostraQuemEstaOnlineEDesconectarRestaura()
+        Dim email As String = "", senha As String = ""
+        Dim outro As String = NovaConta("Lia", email, senha)
+        Web.PostDadosWeb("http://chatserver.example/ConectaMChat.php", "ID=" & outro & "&CSE=5")
+        Dim id As String = NovaConta("Rui", email, senha)
+        Dim titulo, pai, antes, depois As String
+        Dim vistoOnline, vistoOffline As String
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir(id, "Rui")
+                antes = t.UOnline.Document.GetElementById("Uonline").InnerHtml
+                t.FicarOnlineToolStripMenuItem1.PerformClick()
+                titulo = t.UOnline.Document.GetElementById(outro).GetAttribute("title")
+                pai = t.UOnline.Document.GetElementById(outro).Parent.Id
+                vistoOnline = Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=" & outro)
+                t.FicarOnlineToolStripMenuItem1.PerformClick()
+                depois = t.UOnline.Document.GetElementById("Uonline").InnerHtml
+                vistoOffline = Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=" & outro)
+            End Sub)
+        Assert.Equal({"Conexão|Você agora está online", "Conexão|Você agora está offline"}, Mensagens)
+        Assert.Equal({"Lia", "Uonline"}, {titulo, pai})
+        Assert.Equal(antes, depois)
+        Assert.Contains(id & "||", vistoOnline)
+        Assert.DoesNotContain(id & "||", vistoOffline)
+        Dim feed As String = Web.RequestDadosWeb("http://chatserver.example/PaPoChat.multi")
+        Assert.True(feed.IndexOf("||" & id & "||||SeConecta||Rui[[") < feed.IndexOf("||" & id & "||||SeDesconecta||Rui"))
+    End Sub
+
+    <Fact>
+    Public Sub ConviteRecebidoEAceito()
+        Dim nome, cid As String
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir("31", "Ana")
+                t.CarregaMensagens("10||32||31||Convite||Bea")
+                nome = Forms.ConviteRecebido.TextoNomeUsu.Text
+                cid = Forms.ConviteRecebido.CID
+                Forms.ConviteRecebido.BTAceitar.PerformClick()
+            End Sub)
+        Assert.Equal({"Bea", "32"}, {nome, cid})
+        Assert.Equal({"|Seu convite foi confirmado com Sucesso"}, Mensagens)
+        Assert.Contains("||31||32||ConviteAceito||Ana", Web.RequestDadosWeb("http://chatserver.example/PaPoChat.multi"))
+    End Sub
+
+    <Fact>
+    Public Sub CarregaMensagensNasPaginas()
+        Dim sala, conectados, emOnline, mensagem, imagem, aposSaida As String
+        Dim quantas, aposVelha As Integer
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir("41", "Ana")
+                t.CarregaMensagens("10||42||41||ConviteAceito||Bea" & vbLf & "11||43||||SeConecta||Caio[[01/01/1990[[Masculino[[Amizade%%" & vbLf & "12||42||41||||Bea: oi [feliz.gif] tudo bem")
+                sala = t.ChatTela.Document.GetElementById("42").GetAttribute("title")
+                conectados = t.ChatTela.Document.GetElementById("Conectados").GetAttribute("value")
+                emOnline = t.UOnline.Document.GetElementById("43").GetAttribute("title")
+                Dim ultima As HtmlElement = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Cast(Of HtmlElement)().Last()
+                quantas = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Count
+                mensagem = ultima.InnerHtml
+                imagem = ultima.GetElementsByTagName("IMG")(0).GetAttribute("src")
+                t.CarregaMensagens("9||42||41||||Bea: antiga" & vbLf & "13||42||||SeDesconecta||Bea" & vbLf & "14||43||||SeDesconecta||Caio")
+                aposVelha = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Count
+                aposSaida = t.ChatTela.Document.GetElementById("Online").InnerHtml & t.UOnline.Document.GetElementById("Uonline").InnerHtml
+            End Sub)
+        Assert.Equal({"Bea", "42", "Caio", "feliz.gif"}, {sala, conectados, emOnline, imagem})
+        Assert.StartsWith("Bea: oi  tudo bem<img", mensagem)
+        Assert.Contains(Mensagens, Function(m As String) m.StartsWith("PARABÉNS|Parabéns Bea aceitou seu convite"))
+        Assert.Equal(quantas, aposVelha)
+        Assert.DoesNotContain("42", aposSaida)
+        Assert.DoesNotContain("43", aposSaida)
+    End Sub
+
+    <Fact>
+    Public Sub SalaSoComAlguemEPublicidadeNela()
+        Dim email As String = "", senha As String = ""
+        Dim id As String = NovaConta("Ivo", email, senha)
+        Dim abas As New List(Of Integer)
+        Dim texto, banner As Boolean
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir(id, "Ivo")
+                t.TabControl1.SelectedIndex = 1
+                abas.Add(t.TabControl1.SelectedIndex)
+                t.FicarOnlineToolStripMenuItem1.PerformClick()
+                t.TabControl1.SelectedIndex = 1
+                abas.Add(t.TabControl1.SelectedIndex)
+                t.CarregaMensagens("99999999999999||52||" & id & "||ConviteAceito||Bea")
+                t.TabControl1.SelectedIndex = 1
+                abas.Add(t.TabControl1.SelectedIndex)
+                Dim tick = GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                For i As Integer = 1 To 200
+                    tick.Invoke(t.TimerPubli, {EventArgs.Empty})
+                    Threading.Thread.Sleep(3)
+                Next
+                For Each ad As HtmlElement In t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV")
+                    Dim link As HtmlElement = ad.GetElementsByTagName("A")(0)
+                    texto = texto Or (ad.GetAttribute("class") = "Publicidade" And link.InnerHtml = "Conheça a ajuda da sala de bate papo")
+                    banner = banner Or (ad.GetAttribute("class") = "Publicidade" And link.GetElementsByTagName("IMG").Count = 1)
+                Next
+                t.Close()
+            End Sub)
+        Assert.Equal({0, 0, 1}, abas)
+        Assert.Equal(2, Mensagens.Where(Function(m) m.StartsWith("OPS!|Para acessar a sala é necessário")).Count())
+        Assert.True(texto And banner)
+    End Sub
+
+    <Fact>
+    Public Sub AjudaCarregaAPagina()
+        Dim titulo As String
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir("61", "Ana")
+                t.TabControl1.SelectedIndex = 2
+                titulo = t.AjudaMChat.Document.Title
+            End Sub)
+        Assert.Equal("Ajuda", titulo)
+    End Sub
+
+    <Fact>
+    Public Sub BloqDenMarcaBloqueadosEMensagensOffLineSemEles()
+        Dim email As String = "", senha As String = ""
+        Dim id As String = NovaConta("Jo", email, senha)
+        Dim bloqueado As String = NovaConta("Kai", email, senha)
+        Dim livre As String = NovaConta("Leo", email, senha)
+        For Each de As String In {bloqueado, livre}
+            Web.PostDadosWeb("http://chatserver.example/EnviaMensOFF.php", "ID=" & de & "&Destino=" & id & "&Titulo=De " & de & "&Mensagem=Oi&CSE=1")
+        Next
+        Dim estilos As String(), mensOff As String
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir(id, "Jo")
+                t.Bloqueios = "'" & bloqueado & "'"
+                Forms.BloqDen.Show()
+                Dim pagina As HtmlDocument = Forms.BloqDen.BloqueiosNav.Document
+                estilos = {pagina.GetElementById(bloqueado).Style, pagina.GetElementById(livre).Style, pagina.GetElementById(livre).GetAttribute("nome")}
+                t.AtualizaUsuMensOFF()
+                mensOff = t.UOnline.Document.GetElementById("MensOFF").InnerHtml
+            End Sub)
+        Assert.Equal({"border:4px solid #FF5050", "", "Leo"}, estilos)
+        Assert.Contains("De " & livre, mensOff)
+        Assert.DoesNotContain("De " & bloqueado, mensOff)
+    End Sub
+End Class
