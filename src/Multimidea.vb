@@ -76,7 +76,7 @@ Public Class Multimidea
         Dim PictureBox As PictureBox = CType(sender, PictureBox)
         Dim i As Integer = Convert.ToInt32(PictureBox.Name)
         ' Keeps the path relative to Bibliotecas, such as MultiDir\photo.jpg.
-        Tela.MultiArq = list.Item(i).ToString.Replace(Tela.Diretorio & "\Bibliotecas\", "")
+        Tela.MultiArq = Tela.MultiDir & "\" & listN.Item(i).ToString
         IncluirMM(Tela.MultiArq)
 
     End Sub

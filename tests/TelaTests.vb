@@ -45,23 +45,22 @@ Public Class TelaTests
         Web.PostDadosWeb("http://chatserver.example/ConectaMChat.php", "ID=" & outro & "&CSE=5")
         Dim id As String = NovaConta("Rui", email, senha)
         Dim titulo, pai, antes, depois As String
-        Dim vistoOnline, vistoOffline As String
+        Dim vistoOnline, vistoOffline As Boolean
         Run(Sub()
                 Dim t As WindowsMulti1.Tela = Abrir(id, "Rui")
                 antes = t.UOnline.Document.GetElementById("Uonline").InnerHtml
                 t.FicarOnlineToolStripMenuItem1.PerformClick()
                 titulo = t.UOnline.Document.GetElementById(outro).GetAttribute("title")
                 pai = t.UOnline.Document.GetElementById(outro).Parent.Id
-                vistoOnline = Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=" & outro)
+                vistoOnline = EstaOnline(id)
                 t.FicarOnlineToolStripMenuItem1.PerformClick()
                 depois = t.UOnline.Document.GetElementById("Uonline").InnerHtml
-                vistoOffline = Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=" & outro)
+                vistoOffline = EstaOnline(id)
             End Sub)
         Assert.Equal({"Conexão|Você agora está online", "Conexão|Você agora está offline"}, Mensagens)
         Assert.Equal({"Lia", "Uonline"}, {titulo, pai})
         Assert.Equal(antes, depois)
-        Assert.Contains(id & "||", vistoOnline)
-        Assert.DoesNotContain(id & "||", vistoOffline)
+        Assert.Equal({True, False}, {vistoOnline, vistoOffline})
         Dim feed As String = Web.RequestDadosWeb("http://chatserver.example/PaPoChat.multi")
         Assert.True(feed.IndexOf("||" & id & "||||SeConecta||Rui[[") < feed.IndexOf("||" & id & "||||SeDesconecta||Rui"))
     End Sub
@@ -83,11 +82,11 @@ Public Class TelaTests
 
     <Fact>
     Public Sub CarregaMensagensNasPaginas()
-        Dim sala, conectados, emOnline, mensagem, imagem, aposSaida As String
+        Dim sala, conectados, emOnline, mensagem, imagem, comando, aposSaida As String
         Dim quantas, aposVelha As Integer
         Run(Sub()
                 Dim t As WindowsMulti1.Tela = Abrir("41", "Ana")
-                t.CarregaMensagens("10||42||41||ConviteAceito||Bea" & vbLf & "11||43||||SeConecta||Caio[[01/01/1990[[Masculino[[Amizade%%" & vbLf & "12||42||41||||Bea: oi [feliz.gif] tudo bem")
+                t.CarregaMensagens("10||42||41||ConviteAceito||Bea" & vbLf & "11||43||||SeConecta||Caio[[01/01/1990[[Masculino[[Amizade%%" & vbLf & "12||42||41||Emoticons\branco.gif||Bea: oi [feliz.gif] tudo bem")
                 sala = t.ChatTela.Document.GetElementById("42").GetAttribute("title")
                 conectados = t.ChatTela.Document.GetElementById("Conectados").GetAttribute("value")
                 emOnline = t.UOnline.Document.GetElementById("43").GetAttribute("title")
@@ -95,12 +94,14 @@ Public Class TelaTests
                 quantas = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Count
                 mensagem = ultima.InnerHtml
                 imagem = ultima.GetElementsByTagName("IMG")(0).GetAttribute("src")
+                comando = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("IMG").Cast(Of HtmlElement)().Last().GetAttribute("src")
                 t.CarregaMensagens("9||42||41||||Bea: antiga" & vbLf & "13||42||||SeDesconecta||Bea" & vbLf & "14||43||||SeDesconecta||Caio")
                 aposVelha = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Count
                 aposSaida = t.ChatTela.Document.GetElementById("Online").InnerHtml & t.UOnline.Document.GetElementById("Uonline").InnerHtml
             End Sub)
         Assert.Equal({"Bea", "42", "Caio", "feliz.gif"}, {sala, conectados, emOnline, imagem})
         Assert.StartsWith("Bea: oi  tudo bem<img", mensagem)
+        Assert.Equal(Diretorio & "\Bibliotecas\Emoticons\branco.gif", comando)
         Assert.Contains(Mensagens, Function(m As String) m.StartsWith("PARABÉNS|Parabéns Bea aceitou seu convite"))
         Assert.Equal(quantas, aposVelha)
         Assert.DoesNotContain("42", aposSaida)
@@ -135,6 +136,8 @@ Public Class TelaTests
                 Next
                 t.Close()
             End Sub)
+        Assert.Equal("Conexão|Você agora está offline", Mensagens.Last())
+        Assert.False(EstaOnline(id))
         Assert.Equal({0, 0, 1}, abas)
         Assert.Equal(2, Mensagens.Where(Function(m) m.StartsWith("OPS!|Para acessar a sala é necessário")).Count())
         Assert.True(texto And banner)
@@ -173,5 +176,24 @@ Public Class TelaTests
         Assert.Equal({"border:4px solid #FF5050", "", "Leo"}, estilos)
         Assert.Contains("De " & livre, mensOff)
         Assert.DoesNotContain("De " & bloqueado, mensOff)
+    End Sub
+
+    <Fact>
+    Public Sub MultimideaPoeAEscolhaNaSala()
+        Dim itens As String(), previa, escolha As String
+        Run(Sub()
+                Dim t As WindowsMulti1.Tela = Abrir("71", "Ana")
+                t.MultiDir = "Sons"
+                Dim m As New WindowsMulti1.Multimidea()
+                m.Show()
+                Dim caixas = m.Controls(0).Controls.OfType(Of PictureBox)().ToList()
+                itens = m.Controls(0).Controls.OfType(Of Label)().Select(Function(l) l.Text).ToArray()
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caixas(0), {EventArgs.Empty})
+                previa = t.ChatTela.Document.GetElementById("MultiMCopia").GetAttribute("src")
+                escolha = t.ChatTela.Document.GetElementById("MultimidiaX").GetAttribute("value")
+            End Sub)
+        Assert.Equal({"silencio.wav"}, itens)
+        Assert.Equal(Diretorio & "\imagens\audio-x-wav.png", previa)
+        Assert.Equal("Sons\silencio.wav", escolha)
     End Sub
 End Class

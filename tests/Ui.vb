@@ -36,6 +36,11 @@ Public Module Ui
         End Using
     End Function
 
+    ' Whether the server lists the account among those online.
+    Function EstaOnline(ByVal id As String) As Boolean
+        Return Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=0").Split(CChar(vbLf)).Any(Function(l) l.StartsWith(id & "||"))
+    End Function
+
     ' Registers an account as Configs does and returns its ID and the password the server "mailed".
     Function NovaConta(ByVal nome As String, ByRef email As String, ByRef senha As String) As String
         email = Guid.NewGuid().ToString("N") & "@exemplo.com"
@@ -65,15 +70,6 @@ Public Module Ui
         Run(Sub() lido = valor())
         Return lido
     End Function
-
-    ' Waits on the UI thread, keeping its messages flowing, until the condition holds.
-    Sub Esperar(ByVal condicao As Func(Of Boolean), Optional ByVal segundos As Integer = 15)
-        Dim limite As Date = Date.Now.AddSeconds(segundos)
-        Do Until condicao() OrElse Date.Now > limite
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
 
     Private Sub Iniciar()
         Dim pronto As New Threading.ManualResetEvent(False)
