@@ -50,9 +50,7 @@ Public Class ArquivoTests
     Public Sub ImportarArquivoLeOsCamposEBaixaAFoto()
         Dim email As String = "", senha As String = ""
         Dim id As String = NovaConta("Caio", email, senha)
-        Dim foto As String = Path.Combine(Path.GetTempPath(), id & ".jpg")
-        File.Copy(Path.Combine(Diretorio, "imagens", "branco.jpg"), foto, True)
-        Call New Net.WebClient().UploadFile("http://servidor.example/UploadFotoMChat.php", foto)
+        Dim foto As String = EnviarFoto(id)
         Dim origem As String = Path.GetTempFileName()
         Run(Sub()
                 File.WriteAllText(origem, Forms.Configs.Cryptos(id & "||Caio||" & email & "||03/03/1993||Masculino||Amizade%%||" & senha & "||"))

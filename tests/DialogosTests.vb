@@ -29,9 +29,7 @@ Public Class DialogosTests
     Public Sub ImportarContaPorEmailESenha()
         Dim email As String = "", senha As String = ""
         Dim id As String = NovaConta("Eva", email, senha)
-        Dim foto As String = Path.Combine(Path.GetTempPath(), id & ".jpg")
-        File.Copy(Path.Combine(Diretorio, "imagens", "branco.jpg"), foto, True)
-        Call New Net.WebClient().UploadFile("http://servidor.example/UploadFotoMChat.php", foto)
+        Dim foto As String = EnviarFoto(id)
         Run(Sub()
                 Dim i As WindowsMulti1.Importar = Forms.Importar
                 i.Show()

@@ -36,6 +36,14 @@ Public Module Ui
         End Using
     End Function
 
+    ' Uploads a photo for the account as Configs does, and returns its file.
+    Function EnviarFoto(ByVal id As String) As String
+        Dim foto As String = Path.Combine(Path.GetTempPath(), id & ".jpg")
+        File.Copy(Path.Combine(Diretorio, "imagens", "branco.jpg"), foto, True)
+        Call New Net.WebClient().UploadFile("http://servidor.example/UploadFotoMChat.php", foto)
+        Return foto
+    End Function
+
     ' Whether the server lists the account among those online.
     Function EstaOnline(ByVal id As String) As Boolean
         Return Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=0").Split(CChar(vbLf)).Any(Function(l) l.StartsWith(id & "||"))
