@@ -5,11 +5,6 @@ Public Class ArquivoTests
         Limpar()
     End Sub
 
-    Private Shared Sub Confirmar(ByVal dialogo As FileDialog, ByVal arquivo As String)
-        dialogo.FileName = arquivo
-        GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialogo, {New ComponentModel.CancelEventArgs()})
-    End Sub
-
     <Fact>
     Public Sub ExportarCopiaConfiguracaoOuAvisaQueNaoExiste()
         Dim destino As String = Path.GetTempFileName()

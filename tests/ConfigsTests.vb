@@ -47,8 +47,7 @@ Public Class ConfigsTests
                 c.Nascimento.Text = "03/03/1993"
                 ' What Alterar Imagem sets before its file dialog, which the test answers itself.
                 GetType(WindowsMulti1.Configs).GetField("ObjetoS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(c, "Imagem")
-                c.Carregar.FileName = Path.Combine(Diretorio, "imagens", "branco.jpg")
-                GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.Carregar, {New ComponentModel.CancelEventArgs()})
+                Confirmar(c.Carregar, Path.Combine(Diretorio, "imagens", "branco.jpg"))
                 c.BotaoGravar.PerformClick()
                 id = Forms.Tela.ID
             End Sub)

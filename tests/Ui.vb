@@ -72,6 +72,12 @@ Public Module Ui
         If erro IsNot Nothing Then Throw New Exception(erro.ToString() & vbLf & String.Join(vbLf, Log()), erro)
     End Sub
 
+    ' Answers a file dialog with a file, as its OK button does, without showing it.
+    Sub Confirmar(ByVal dialogo As FileDialog, ByVal arquivo As String)
+        dialogo.FileName = arquivo
+        GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialogo, {New ComponentModel.CancelEventArgs()})
+    End Sub
+
     ' Reads a value on the UI thread, where the program's default forms are.
     Function Ler(Of T)(ByVal valor As Func(Of T)) As T
         Dim lido As T
