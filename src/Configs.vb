@@ -20,7 +20,9 @@ Public Class Configs
             Feminino.Checked = True
         End If
         If My.Computer.FileSystem.FileExists(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg") Then
-            PictureBox1.Load(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg")
+            Dim foto As New IO.FileStream(Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", IO.FileMode.Open)
+            PictureBox1.Image = New Bitmap(Image.FromStream(foto))
+            foto.Close()
         End If
 
         For Each Caixa As CheckBox In Me.Controls.OfType(Of CheckBox)()

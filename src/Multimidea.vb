@@ -43,7 +43,9 @@ Public Class Multimidea
             PictureBox1.Size = New Size(100, 100)
             ' Sounds have no picture, so a fixed audio icon stands in for them.
             If Textos.Text.Contains(".wav") Then
-                PictureBox1.Load(Tela.Diretorio & "\imagens\audio-x-wav.png")
+                Dim icone As New IO.FileStream(Tela.Diretorio & "\imagens\audio-x-wav.png", IO.FileMode.Open)
+                PictureBox1.Image = New Bitmap(Image.FromStream(icone))
+                icone.Close()
             Else
                 PictureBox1.Image = Thumbnail(list.Item(i).ToString)
             End If

@@ -57,16 +57,19 @@ Public Class ConfigsTests
         Assert.Equal(foto, New Net.WebClient().DownloadData("http://chatserver.example/Logados_Fotos/" & id & ".jpg"))
 
         Dim lida As WindowsMulti1.Tela = Nothing
+        Dim fotoMostrada As Boolean
         Run(Sub()
                 Forms.Tela = Nothing
                 lida = Forms.Tela
                 lida.Diretorio = Diretorio
                 lida.Show()
                 Forms.Configs.Show()
+                fotoMostrada = Forms.Configs.PictureBox1.Image IsNot Nothing
                 Forms.Configs.Nome.Text = "Beatriz"
                 Forms.Configs.BotaoGravar.PerformClick()
                 lida.Close()
             End Sub)
+        Assert.True(fotoMostrada)
         Assert.Equal(id, lida.ID)
         Assert.Equal(email, lida.Email)
         Assert.Contains("Dados Alterados|Dados de Cadastro alterados com Sucesso" & vbCrLf & "OK", Mensagens)

@@ -180,7 +180,7 @@ Public Class TelaTests
 
     <Fact>
     Public Sub MultimideaPoeAEscolhaNaSala()
-        Dim itens As String(), previa, escolha As String
+        Dim itens As String(), previa, escolha As String, icone As Boolean
         Run(Sub()
                 Dim t As WindowsMulti1.Tela = Abrir("71", "Ana")
                 t.MultiDir = "Sons"
@@ -188,11 +188,13 @@ Public Class TelaTests
                 m.Show()
                 Dim caixas = m.Controls(0).Controls.OfType(Of PictureBox)().ToList()
                 itens = m.Controls(0).Controls.OfType(Of Label)().Select(Function(l) l.Text).ToArray()
+                icone = caixas(0).Image IsNot Nothing
                 GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(caixas(0), {EventArgs.Empty})
                 previa = t.ChatTela.Document.GetElementById("MultiMCopia").GetAttribute("src")
                 escolha = t.ChatTela.Document.GetElementById("MultimidiaX").GetAttribute("value")
             End Sub)
         Assert.Equal({"silencio.wav"}, itens)
+        Assert.True(icone)
         Assert.Equal(Diretorio & "\imagens\audio-x-wav.png", previa)
         Assert.Equal("Sons\silencio.wav", escolha)
     End Sub
