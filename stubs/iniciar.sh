@@ -16,6 +16,7 @@ mono stubs/ChatServer/bin/Debug/net48/ChatServer.exe "$PORTA" stubs/ChatServer/c
 SERVIDOR=$!
 trap 'kill $SERVIDOR' EXIT
 sleep 1
+export ALSA_CONFIG_PATH=/usr/share/alsa/alsa.conf:$PWD/stubs/som-nulo.conf
 export LANG=pt_BR.UTF-8 MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit http_proxy=http://127.0.0.1:$PORTA https_proxy=http://127.0.0.1:$PORTA
 cd src/bin/Debug/net48
 mono WindowsMulti1.exe
