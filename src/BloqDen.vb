@@ -67,8 +67,8 @@ Public Class BloqDen
     Private Sub GravarAlts()
         Dim Dads As String = Tela.ID & "||" & Tela.Nome & "||" & Tela.Email & "||" & Tela.Nascimento & "||" & Tela.Sexo & "||" & Tela.Interesses & "||" & Tela.Senha & "||" & Tela.Bloqueios
 
-        Dim str As String = "ID=" & Tela.ID & "&Nome=" & Tela.Nome & "&Email=" & Tela.Email & "&Senha=" & Tela.Senha & "&Nascimento=" & Tela.Nascimento & "&Sexo=" & Tela.Sexo
-        str += ("&Interesses=" & Tela.Interesses & "&Bloqueios=" & Tela.Bloqueios)
+        Dim str As String = "ID=" & Tela.ID & "&Nome=" & Uri.EscapeDataString(Tela.Nome) & "&Email=" & Uri.EscapeDataString(Tela.Email) & "&Senha=" & Uri.EscapeDataString(Tela.Senha) & "&Nascimento=" & Tela.Nascimento & "&Sexo=" & Tela.Sexo
+        str += ("&Interesses=" & Uri.EscapeDataString(Tela.Interesses) & "&Bloqueios=" & Tela.Bloqueios)
 
         Dim tex As String = wa.PostDadosWeb("https://chat.example/AlteraMChat.php", str)
         If tex = "OK" Then

@@ -41,7 +41,7 @@ Public Class Configs
 
         Dim Respr As String
         Dim Resps As String = Tela.ID & "||" & Nome.Text & "||" & Email.Text & "||" & Nascimento.Text & "||"
-        Dim Params As String = "&ID=" & Tela.ID & "&Nome=" & Nome.Text & "&Email=" & Email.Text & "&Nascimento=" & Nascimento.Text & "&Sexo="
+        Dim Params As String = "&ID=" & Tela.ID & "&Nome=" & Uri.EscapeDataString(Nome.Text) & "&Email=" & Uri.EscapeDataString(Email.Text) & "&Nascimento=" & Nascimento.Text & "&Sexo="
         If Feminino.Checked Then
             Resps = Resps & "Feminino" & "||"
             Tela.Sexo = "Feminino"
@@ -60,7 +60,7 @@ Public Class Configs
                 If rcheck.Checked Then
                     Resps = Resps & rcontrol.Text & "%%"
                     Tela.Interesses = Tela.Interesses & rcontrol.Text & "%%"
-                    Params = Params & rcontrol.Text & "%%"
+                    Params = Params & Uri.EscapeDataString(rcontrol.Text & "%%")
                 End If
 
             End If

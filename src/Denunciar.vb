@@ -35,7 +35,7 @@ Public Class Denunciar
             Call MessageBox.Show("Favor informar mais detalhes sobre a denúncia")
             Exit Sub
         End If
-        Dim post As String = "Origem=" & Tela.ID & "&Nome=" & Tela.Nome & "&Descricao=" & Descricao.Text & "&CSE=" & Tela.CodCon
+        Dim post As String = "Origem=" & Tela.ID & "&Nome=" & Uri.EscapeDataString(Tela.Nome) & "&Descricao=" & Uri.EscapeDataString(Descricao.Text) & "&CSE=" & Tela.CodCon
         post &= "&Destino=" & destino & "&Tipos=" & tipo
         Dim x As String = wa.PostDadosWeb("https://servidor.example/multimensDEN12532.php", post)
         ' Option Compare Text makes this comparison case-insensitive, so any casing of OK counts

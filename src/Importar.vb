@@ -17,7 +17,7 @@ Public Class Importar
             Dim conteudo As String
             Dim dadosUser As String
             Dim Usuarios() As String
-            conteudo = "Email=" & Email.Text & "&Senha=" & Senha.Text
+            conteudo = "Email=" & Uri.EscapeDataString(Email.Text) & "&Senha=" & Uri.EscapeDataString(Senha.Text)
             dadosUser = wa.PostDadosWeb("https://chatservice.example/ImportaMChat.php", conteudo)
             If dadosUser = "0" Then
                 MessageBox.Show("Falta Dados", "Erro")
@@ -75,7 +75,7 @@ Public Class Importar
         If EmailRec.Text <> "" Then
             Dim conteudo As String
             Dim dadosUser As String
-            conteudo = "Email=" & EmailRec.Text
+            conteudo = "Email=" & Uri.EscapeDataString(EmailRec.Text)
             dadosUser = wa.PostDadosWeb("https://chatservice.example/RecuperaSenhaMChat.php", conteudo)
             If dadosUser = "0" Then
                 MessageBox.Show("Falta Dados", "Erro")

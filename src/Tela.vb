@@ -34,7 +34,7 @@ Public Class Tela
                 MessageBox.Show("Você agora está offline", "Conexão")
                 EstadoCon = "Desconectado"
                 Me.FicarOnlineToolStripMenuItem1.Text = "Ficar &Online"
-                PostData2 = "DMensC=" & ID.ToString() & "||||SeDesconecta||" & Nome & "&CSE=" & CodCon.ToString() & "&Nome=" & Nome & "&Usuario=" & ID
+                PostData2 = "DMensC=" & Uri.EscapeDataString(ID.ToString() & "||||SeDesconecta||" & Nome) & "&CSE=" & CodCon.ToString() & "&Nome=" & Uri.EscapeDataString(Nome) & "&Usuario=" & ID
                 DesConecta = wc.PostDadosWeb("http://chatserver.example/multimensagem5532.php", PostData2)
             Else
                 MessageBox.Show(DesConecta, "ERRO")
@@ -421,7 +421,7 @@ Public Class Tela
         Else
             If Me.FicarOnlineToolStripMenuItem1.Text = "Ficar &Online" Then
                 CriaCodCon()
-                Dim PostData As String = "ID=" + ID.ToString() & "&Nome=" & Nome & "&Email=" & Email & "&Nascimento=" & Nascimento & "&Sexo=" & Sexo & "&Preferencias=" & Interesses & "&CSE=" & CodCon.ToString()
+                Dim PostData As String = "ID=" + ID.ToString() & "&Nome=" & Uri.EscapeDataString(Nome) & "&Email=" & Uri.EscapeDataString(Email) & "&Nascimento=" & Nascimento & "&Sexo=" & Sexo & "&Preferencias=" & Uri.EscapeDataString(Interesses) & "&CSE=" & CodCon.ToString()
                 Dim ConectaX As String = wc.PostDadosWeb("http://chatserver.example/ConectaMChat.php", PostData)
                 If ConectaX = "OK" Then
                     EstadoCon = "Conectado"
@@ -430,7 +430,7 @@ Public Class Tela
                     LeUsuOnline()
                     Me.FicarOnlineToolStripMenuItem1.Text = "&Desconectar"
                     TimerChat.Start()
-                    PostData = "DMensC=" & ID.ToString() & "||||SeConecta||" & Nome & "[[" & Nascimento & "[[" & Sexo & "[[" & Interesses & "&CSE=" & CodCon.ToString() & "&Nome=" & Nome & "&Usuario=" & ID
+                    PostData = "DMensC=" & Uri.EscapeDataString(ID.ToString() & "||||SeConecta||" & Nome & "[[" & Nascimento & "[[" & Sexo & "[[" & Interesses) & "&CSE=" & CodCon.ToString() & "&Nome=" & Uri.EscapeDataString(Nome) & "&Usuario=" & ID
                     ConectaX = wc.PostDadosWeb("http://chatserver.example/multimensagem5532.php", PostData)
                     MessageBox.Show("Você agora está online", "Conexão")
                 End If
@@ -446,7 +446,7 @@ Public Class Tela
                     ChatTela.Document.GetElementById("Online").InnerHtml = "<b>Conectados</b><br>"
                     TabControl1.SelectedIndex = 0
                     UConectados = New String() {}
-                    PostData2 = "DMensC=" & ID.ToString() & "||||SeDesconecta||" & Nome & "&CSE=" & CodCon.ToString() & "&Nome=" & Nome & "&Usuario=" & ID
+                    PostData2 = "DMensC=" & Uri.EscapeDataString(ID.ToString() & "||||SeDesconecta||" & Nome) & "&CSE=" & CodCon.ToString() & "&Nome=" & Uri.EscapeDataString(Nome) & "&Usuario=" & ID
                     DesConecta = wc.PostDadosWeb("http://chatserver.example/multimensagem5532.php", PostData2)
                 Else
                     MessageBox.Show(DesConecta, "ERRO")
@@ -526,7 +526,7 @@ Public Class Tela
         End If
     End Sub
     Private Sub EnviarConviteUsu(ByVal CID As String)
-        Dim DadosPost As String = "DMensC=" & ID.ToString() & "||" & CID & "||Convite||" & Nome & "&CSE=" & CodCon.ToString() & "&Nome=" & Nome & "&Usuario=" & ID
+        Dim DadosPost As String = "DMensC=" & Uri.EscapeDataString(ID.ToString() & "||" & CID & "||Convite||" & Nome) & "&CSE=" & CodCon.ToString() & "&Nome=" & Uri.EscapeDataString(Nome) & "&Usuario=" & ID
         Dim EnCO As String = wc.PostDadosWeb("http://chatserver.example/multimensagem5532.php", DadosPost)
         If EnCO = "OK" Then
             Dim VetCEnviados As String = String.Join(",", UCEnviados)
@@ -539,7 +539,7 @@ Public Class Tela
         End If
     End Sub
     Sub ConfirmarConviteUsu(ByVal CID As String)
-        Dim PostData As String = "DMensC=" & ID.ToString() & "||" & CID & "||ConviteAceito||" & Nome & "&CSE=" & CodCon.ToString() & "&Nome=" & Nome & "&Usuario=" & ID
+        Dim PostData As String = "DMensC=" & Uri.EscapeDataString(ID.ToString() & "||" & CID & "||ConviteAceito||" & Nome) & "&CSE=" & CodCon.ToString() & "&Nome=" & Uri.EscapeDataString(Nome) & "&Usuario=" & ID
         Dim ConAceito As String = wc.PostDadosWeb("http://chatserver.example/multimensagem5532.php", PostData)
         If ConAceito = "OK" Then
             MessageBox.Show("Seu convite foi confirmado com Sucesso")
@@ -547,7 +547,7 @@ Public Class Tela
 
     End Sub
     Sub EnviarMensOFF(ByVal Titulo As String, ByVal Mensagem As String, ByVal Destino As String)
-        Dim PostData As String = "ID=" & ID.ToString() & "&Destino=" & Destino & "&Titulo=" & Titulo & "&Mensagem=" & Mensagem & "&CSE=" & CodCon.ToString()
+        Dim PostData As String = "ID=" & ID.ToString() & "&Destino=" & Destino & "&Titulo=" & Uri.EscapeDataString(Titulo) & "&Mensagem=" & Uri.EscapeDataString(Mensagem) & "&CSE=" & CodCon.ToString()
         Dim EnMO As String = wc.PostDadosWeb("http://chatserver.example/EnviaMensOFF.php", PostData)
         If EnMO = "OK" Then
             MessageBox.Show("Sua mensagem foi enviada com Sucesso", "Mensagem enviada", MessageBoxButtons.OK, MessageBoxIcon.Information)

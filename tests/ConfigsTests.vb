@@ -36,7 +36,7 @@ Public Class ConfigsTests
     End Sub
     <Fact>
     Public Sub RegistraComFotoEDepoisAlteraONome()
-        Dim email As String = Guid.NewGuid().ToString("N") & "@exemplo.com"
+        Dim email As String = Guid.NewGuid().ToString("N") & "+bia@exemplo.com"
         Dim config As String = Path.Combine(Biblioteca, "configuracoes.dad")
         Dim id As Integer
         Run(Sub()
@@ -75,6 +75,6 @@ Public Class ConfigsTests
         Assert.Contains("Dados Alterados|Dados de Cadastro alterados com Sucesso" & vbCrLf & "OK", Mensagens)
         Assert.StartsWith(id & "||Beatriz||" & email, Forms.Configs.DeCryptos(File.ReadAllText(config)))
         Dim senha As String = Log().Last(Function(l) l.StartsWith("Senha enviada para " & email)).Split(" "c).Last()
-        Assert.StartsWith(id & "||Beatriz||", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & email & "&Senha=" & senha))
+        Assert.StartsWith(id & "||Beatriz||", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & Uri.EscapeDataString(email) & "&Senha=" & senha))
     End Sub
 End Class

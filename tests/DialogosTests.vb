@@ -17,12 +17,12 @@ Public Class DialogosTests
                 d.Ofensivo.Checked = True
                 d.Descricao.Text = "Curta demais"
                 d.Button2.PerformClick()
-                d.Descricao.Text = "Mandou imagens ofensivas na sala várias vezes."
+                d.Descricao.Text = "Mandou imagens ofensivas & piadas + insultos na sala."
                 d.Button2.PerformClick()
                 Assert.True(d.IsDisposed)
             End Sub)
         Assert.Equal({"|Favor informar qual o tipo de denúncia", "|Favor informar mais detalhes sobre a denúncia", "Denúncia Registrada|Denúncia registrada com Sucesso" & vbCrLf & "Esta será analisada em breve!"}, Mensagens)
-        Assert.Contains("Denúncia de 0 contra " & destino & " (Ofensivo): Mandou imagens ofensivas na sala várias vezes.", Log())
+        Assert.Contains("Denúncia de 0 contra " & destino & " (Ofensivo): Mandou imagens ofensivas & piadas + insultos na sala.", Log())
     End Sub
 
     <Fact>

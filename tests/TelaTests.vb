@@ -167,15 +167,21 @@ Public Class TelaTests
         Run(Sub()
                 Dim t As WindowsMulti1.Tela = Abrir(id, "Jo")
                 t.Bloqueios = "'" & bloqueado & "'"
+                t.Email = email
+                t.Senha = senha
                 Forms.BloqDen.Show()
                 Dim pagina As HtmlDocument = Forms.BloqDen.BloqueiosNav.Document
                 estilos = {pagina.GetElementById(bloqueado).Style, pagina.GetElementById(livre).Style, pagina.GetElementById(livre).GetAttribute("nome")}
                 t.AtualizaUsuMensOFF()
                 mensOff = t.UOnline.Document.GetElementById("MensOFF").InnerHtml
+                ' What a click with Bloquear saves; Mono reports no click in a page.
+                GetType(WindowsMulti1.BloqDen).GetMethod("GravarAlts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.BloqDen, Nothing)
             End Sub)
         Assert.Equal({"border:4px solid #FF5050", "", "Leo"}, estilos)
         Assert.Contains("De " & livre, mensOff)
         Assert.DoesNotContain("De " & bloqueado, mensOff)
+        Assert.Contains("Dados Alterados|Dados de Bloqueios alterados com Sucesso" & vbCrLf & "OK", Mensagens)
+        Assert.EndsWith("||" & senha & "||'" & bloqueado & "'", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & Uri.EscapeDataString(email) & "&Senha=" & senha))
     End Sub
 
     <Fact>

@@ -51,8 +51,8 @@ Public Module Ui
 
     ' Registers an account as Configs does and returns its ID and the password the server "mailed".
     Function NovaConta(ByVal nome As String, ByRef email As String, ByRef senha As String) As String
-        email = Guid.NewGuid().ToString("N") & "@exemplo.com"
-        Dim id As String = Web.PostDadosWeb("http://servidor.example/RegistraMChat.php", "ID=0&Nome=" & nome & "&Email=" & email & "&Nascimento=03/03/1993&Sexo=Feminino&Preferencias=Amizade%%")
+        email = Guid.NewGuid().ToString("N") & "+teste@exemplo.com"
+        Dim id As String = Web.PostDadosWeb("http://servidor.example/RegistraMChat.php", "ID=0&Nome=" & nome & "&Email=" & Uri.EscapeDataString(email) & "&Nascimento=03/03/1993&Sexo=Feminino&Preferencias=Amizade%%")
         Dim procurado As String = "Senha enviada para " & email & ": "
         senha = Log().Last(Function(l) l.StartsWith(procurado)).Substring(procurado.Length)
         Return id

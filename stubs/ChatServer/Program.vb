@@ -145,12 +145,12 @@ Module Program
         fluxo.Flush()
     End Sub
 
-    ' A form body or query: name=value pairs split on & and the first =, nothing decoded.
+    ' A form body or query: name=value pairs split on & and the first =, each value URL-decoded.
     Function Campos(ByVal texto As String) As Dictionary(Of String, String)
         Dim dados As New Dictionary(Of String, String)
         For Each par As String In texto.Split("&"c)
             Dim i As Integer = par.IndexOf("="c)
-            If i > 0 Then dados(par.Substring(0, i)) = par.Substring(i + 1)
+            If i > 0 Then dados(par.Substring(0, i)) = WebUtility.UrlDecode(par.Substring(i + 1))
         Next
         Return dados
     End Function
