@@ -24,7 +24,7 @@ Public Class BloqDen
             If dd < 1 Then
                 Exit Sub
             End If
-            If FBloquear.Checked = True Then
+            If FBloquear.Checked = True And Tela.Bloqueios.IndexOf("'" & dest & "'") = -1 Then
                 src.Style = EstiloBlq
                 If Tela.Bloqueios.Length > 2 Then
                     Tela.Bloqueios += ","
@@ -100,7 +100,7 @@ Public Class BloqDen
         For Each e As String In bl
             e = e.Replace("'", "")
             Dim dd As Double = e
-            If dd > 0 Then
+            If dd > 0 And BloqueiosNav.Document.GetElementById(e) IsNot Nothing Then
                 BloqueiosNav.Document.GetElementById(e).Style = EstiloBlq
             End If
 

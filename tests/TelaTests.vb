@@ -166,7 +166,8 @@ Public Class TelaTests
         Dim estilos As String(), mensOff As String
         Run(Sub()
                 Dim t As WindowsMulti1.Tela = Abrir(id, "Jo")
-                t.Bloqueios = "'" & bloqueado & "'"
+                ' An ID blocked earlier that the page no longer lists comes first.
+                t.Bloqueios = "'99999','" & bloqueado & "'"
                 t.Email = email
                 t.Senha = senha
                 Forms.BloqDen.Show()
@@ -181,7 +182,7 @@ Public Class TelaTests
         Assert.Contains("De " & livre, mensOff)
         Assert.DoesNotContain("De " & bloqueado, mensOff)
         Assert.Contains("Dados Alterados|Dados de Bloqueios alterados com Sucesso" & vbCrLf & "OK", Mensagens)
-        Assert.EndsWith("||" & senha & "||'" & bloqueado & "'", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & Uri.EscapeDataString(email) & "&Senha=" & senha))
+        Assert.EndsWith("||" & senha & "||'99999','" & bloqueado & "'", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & Uri.EscapeDataString(email) & "&Senha=" & senha))
     End Sub
 
     <Fact>
