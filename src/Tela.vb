@@ -140,7 +140,7 @@ Public Class Tela
                                 ApagaIDOnline(DadosMen(1))
                             End If
                         Else
-                            If (ID.ToString() = DadosMen(1)) Or (Array.FindIndex(ParaMen, AddressOf buscaX) > 0) Or (ParaMen.Contains(ID.ToString())) Then
+                            If (ID.ToString() = DadosMen(1)) Or (Array.FindIndex(ParaMen, AddressOf buscaX) > -1) Or (ParaMen.Contains(ID.ToString())) Then
                                 Incluir_Mensagem(DadosMen(4))
                                 If DadosMen(3) <> "" Then
                                     Incluir_Comando(DadosMen(3))
@@ -172,13 +172,13 @@ Public Class Tela
         Dim Doc As HtmlDocument = Me.ChatTela.Document
         Dim txtData As HtmlElement = Doc.CreateElement("DIV")
         txtData.SetAttribute("CLASS", "Mensagem")
-        txtData.InnerHtml = Mensagem
+        txtData.InnerHtml = Net.WebUtility.HtmlEncode(Mensagem)
         Dim ParaPost As Integer = InStr(Mensagem, "[")
         Dim ParaPost2 As Integer = InStr(Mensagem, "]") - ParaPost
-        If ParaPost > 0 Then
+        If ParaPost > 0 And ParaPost2 > 0 Then
             Dim Post2Zero As String = Mensagem.Substring(ParaPost, ParaPost2 - 1)
             Mensagem = Mensagem.Remove(ParaPost - 1, ParaPost2 + 1)
-            txtData.InnerHtml = Mensagem
+            txtData.InnerHtml = Net.WebUtility.HtmlEncode(Mensagem)
             If Post2Zero.ToLower() Like "*.gif" Or Post2Zero.ToLower() Like "*.jpg" Then
                 Dim txtArquivo As HtmlElement = Doc.CreateElement("IMG")
                 txtArquivo.SetAttribute("CLASS", "Comando")
@@ -196,13 +196,13 @@ Public Class Tela
         On Error Resume Next
         Dim Doc As HtmlDocument = Me.ChatTela.Document
         Dim ArqLer As String
-        If Comando.IndexOf(".gif") > 0 Or Comando.IndexOf(".jpg") > 0 Then
+        If Comando.ToLower().IndexOf(".gif") > 0 Or Comando.ToLower().IndexOf(".jpg") > 0 Then
             Dim txtData As HtmlElement = Doc.CreateElement("IMG")
             txtData.SetAttribute("CLASS", "Comando")
             txtData.SetAttribute("SRC", Diretorio + "\Bibliotecas\" + Comando.Trim())
             Dim txtBirthDate As HtmlElement = Doc.GetElementById("Tela")
             txtBirthDate.AppendChild(txtData)
-        ElseIf Comando.IndexOf(".wav") <> 0 Then
+        ElseIf Comando.ToLower().IndexOf(".wav") > 0 Then
             ArqLer = Diretorio + "\Bibliotecas\" + Comando.Trim()
             Sound.playSound(ArqLer)
         End If

@@ -82,7 +82,7 @@ Public Class TelaTests
 
     <Fact>
     Public Sub CarregaMensagensNasPaginas()
-        Dim sala, conectados, emOnline, mensagem, imagem, comando, aposSaida As String
+        Dim sala, conectados, emOnline, mensagem, imagem, comando, aposSaida As String, textos As String()
         Dim quantas, aposVelha As Integer
         Run(Sub()
                 Dim t As WindowsMulti1.Tela = Abrir("41", "Ana")
@@ -98,6 +98,9 @@ Public Class TelaTests
                 t.CarregaMensagens("9||42||41||||Bea: antiga" & vbLf & "13||42||||SeDesconecta||Bea" & vbLf & "14||43||||SeDesconecta||Caio")
                 aposVelha = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Count
                 aposSaida = t.ChatTela.Document.GetElementById("Online").InnerHtml & t.UOnline.Document.GetElementById("Uonline").InnerHtml
+                ' A bracket left open does not stop the poll, and markup is shown as text.
+                t.CarregaMensagens("15||42||41||||Bea: [sem fim" & vbLf & "16||42||41||||Bea: <b>oi</b>")
+                textos = t.ChatTela.Document.GetElementById("Tela").GetElementsByTagName("DIV").Cast(Of HtmlElement)().Skip(aposVelha).Select(Function(d) d.InnerHtml).ToArray()
             End Sub)
         Assert.Equal({"Bea", "42", "Caio", "feliz.gif"}, {sala, conectados, emOnline, imagem})
         Assert.StartsWith("Bea: oi  tudo bem<img", mensagem)
@@ -106,6 +109,7 @@ Public Class TelaTests
         Assert.Equal(quantas, aposVelha)
         Assert.DoesNotContain("42", aposSaida)
         Assert.DoesNotContain("43", aposSaida)
+        Assert.Equal({"Bea: [sem fim", "Bea: &lt;b&gt;oi&lt;/b&gt;"}, textos)
     End Sub
 
     <Fact>
