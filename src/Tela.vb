@@ -14,7 +14,7 @@ Public Class Tela
     Public Diretorio As String = Application.StartupPath
     Public MultiDir As String = ""
     Public MultiArq As String = ""
-    Public CodCon As Integer = 0
+    Public CodCon As Long = 0
     Public EstadoCon As String = "Desconectado"
     Public UCEnviados(-1) As String
     Public UConectados(-1) As String
@@ -636,12 +636,12 @@ Public Class Tela
         Dim Segundos As Integer = 0
         Dim DigitosMax As Integer = 2
         For Index As Integer = 0 To DigitosMax
-            Dim codLetra As Integer = Asc(Nome.Substring(Segundos, 1))
+            Dim codLetra As Integer = Asc(Nome.PadRight(3).Substring(Segundos, 1))
             DigitosCod = codLetra.ToString()
             CodigoCon += DigitosCod.PadLeft(3, "0"c)
             Segundos += 1
         Next
-        CodCon = CInt(CodigoCon) * ID
+        CodCon = CLng(CodigoCon) * ID
     End Sub
 
     Dim DesconectadosUM As String

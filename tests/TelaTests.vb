@@ -43,16 +43,20 @@ Public Class TelaTests
         Dim email As String = "", senha As String = ""
         Dim outro As String = NovaConta("Lia", email, senha)
         Web.PostDadosWeb("http://chatserver.example/ConectaMChat.php", "ID=" & outro & "&CSE=5")
-        Dim id As String = NovaConta("Rui", email, senha)
-        Dim titulo, pai, antes, depois As String
-        Dim vistoOnline, vistoOffline As Boolean
+        ' A two-letter name and an ID over 30, whose connection code passes Integer's range.
+        Dim id As String
+        Do
+            id = NovaConta("Ru", email, senha)
+        Loop Until CInt(id) > 30
+        Dim titulo, pai, antes, depois, vistoOnline As String
+        Dim vistoOffline As Boolean
         Run(Sub()
-                Dim t As WindowsMulti1.Tela = Abrir(id, "Rui")
+                Dim t As WindowsMulti1.Tela = Abrir(id, "Ru")
                 antes = t.UOnline.Document.GetElementById("Uonline").InnerHtml
                 t.FicarOnlineToolStripMenuItem1.PerformClick()
                 titulo = t.UOnline.Document.GetElementById(outro).GetAttribute("title")
                 pai = t.UOnline.Document.GetElementById(outro).Parent.Id
-                vistoOnline = EstaOnline(id)
+                vistoOnline = Web.PostDadosWeb("http://chatserver.example/QuenEstaOn.php", "ID=0")
                 t.FicarOnlineToolStripMenuItem1.PerformClick()
                 depois = t.UOnline.Document.GetElementById("Uonline").InnerHtml
                 vistoOffline = EstaOnline(id)
@@ -60,9 +64,10 @@ Public Class TelaTests
         Assert.Equal({"Conexão|Você agora está online", "Conexão|Você agora está offline"}, Mensagens)
         Assert.Equal({"Lia", "Uonline"}, {titulo, pai})
         Assert.Equal(antes, depois)
-        Assert.Equal({True, False}, {vistoOnline, vistoOffline})
+        Assert.Contains(id & "||" & 82117032L * CInt(id) & "||Ru||", vistoOnline)
+        Assert.False(vistoOffline)
         Dim feed As String = Web.RequestDadosWeb("http://chatserver.example/PaPoChat.multi")
-        Assert.True(feed.IndexOf("||" & id & "||||SeConecta||Rui[[") < feed.IndexOf("||" & id & "||||SeDesconecta||Rui"))
+        Assert.True(feed.IndexOf("||" & id & "||||SeConecta||Ru[[") < feed.IndexOf("||" & id & "||||SeDesconecta||Ru"))
     End Sub
 
     <Fact>
