@@ -68,7 +68,7 @@ Public Class Configs
         Next
         If Tela.Interesses <> Respr Then CadAlt += 1
         If Tela.ID = 0 Then
-            Tela.ID = Convert.ToInt32(wa.PostDadosWeb("http://servidor.example/RegistraMChat.php", Params))
+            Integer.TryParse(wa.PostDadosWeb("http://servidor.example/RegistraMChat.php", Params), Tela.ID)
             If Tela.ID < 1 Then
                 MessageBox.Show("Falha ao tentar cadastrar" & vbCrLf & "Favor tentar mais tarde", "ERRO")
                 Exit Sub
@@ -100,11 +100,11 @@ Public Class Configs
                 Catch ex As Exception
                     MessageBox.Show("Falha ao tentar enviar a sua foto" & vbCrLf & "Favor tentar mais tarde", "ERRO")
                 End Try
-
-            ElseIf CadAlt > 0.9 Then
+            End If
+            If CadAlt > 0.9 Then
                 Dim Resultado As String = wa.PostDadosWeb("http://servidor.example/AlteraMChat.php", Params)
                 If Resultado = "OK" Then
-                    Resps = Cryptos(Resps)
+                    Resps = Cryptos(Resps & "||" & Tela.Senha & "||" & Tela.Bloqueios)
                     My.Computer.FileSystem.WriteAllText(Tela.Diretorio & "\Bibliotecas\" & "configuracoes.dad", Resps, False)
                     MessageBox.Show("Dados de Cadastro alterados com Sucesso" & vbCrLf & Resultado, "Dados Alterados")
                     CadAlt = 0
@@ -136,6 +136,8 @@ Public Class Configs
             Dim newB As New Bitmap(CInt(PictureBox2.Width * WidthZoom1), CInt(PictureBox2.Height * HeightZoom1))
             Dim g As Graphics = Graphics.FromImage(newB)
             g.DrawImage(oldB, 0, 0, newB.Width + 1, newB.Height + 1)
+            g.Dispose()
+            oldB.Dispose()
             PictureBox1.Image = newB
             CadAlt += 0.01
         End If

@@ -56,6 +56,10 @@ Public Class ConfigsTests
         Dim foto As Byte() = File.ReadAllBytes(Path.Combine(Biblioteca, id & ".jpg"))
         Assert.Equal(foto, New Net.WebClient().DownloadData("http://chatserver.example/Logados_Fotos/" & id & ".jpg"))
 
+        ' The account as a file import leaves it, with its password and blocks; then a new photo and name.
+        Dim senha As String = Log().Last(Function(l) l.StartsWith("Senha enviada para " & email)).Split(" "c).Last()
+        File.WriteAllText(config, Forms.Configs.Cryptos(id & "||Bia||" & email & "||03/03/1993||Feminino||||" & senha & "||'3'"))
+        Dim fotos As Integer = Log().Count(Function(l) l.Contains("/UploadFotoMChat.php"))
         Dim lida As WindowsMulti1.Tela = Nothing
         Dim fotoMostrada As Boolean
         Run(Sub()
@@ -66,6 +70,8 @@ Public Class ConfigsTests
                 Forms.Configs.Show()
                 fotoMostrada = Forms.Configs.PictureBox1.Image IsNot Nothing
                 Forms.Configs.Nome.Text = "Beatriz"
+                GetType(WindowsMulti1.Configs).GetField("ObjetoS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Forms.Configs, "Imagem")
+                Confirmar(Forms.Configs.Carregar, Path.Combine(Diretorio, "imagens", "branco.jpg"))
                 Forms.Configs.BotaoGravar.PerformClick()
                 lida.Close()
             End Sub)
@@ -73,8 +79,8 @@ Public Class ConfigsTests
         Assert.Equal(id, lida.ID)
         Assert.Equal(email, lida.Email)
         Assert.Contains("Dados Alterados|Dados de Cadastro alterados com Sucesso" & vbCrLf & "OK", Mensagens)
-        Assert.StartsWith(id & "||Beatriz||" & email, Forms.Configs.DeCryptos(File.ReadAllText(config)))
-        Dim senha As String = Log().Last(Function(l) l.StartsWith("Senha enviada para " & email)).Split(" "c).Last()
+        Assert.Equal(id & "||Beatriz||" & email & "||03/03/1993||Feminino||||" & senha & "||'3'", Forms.Configs.DeCryptos(File.ReadAllText(config)))
         Assert.StartsWith(id & "||Beatriz||", Web.PostDadosWeb("https://chatservice.example/ImportaMChat.php", "Email=" & Uri.EscapeDataString(email) & "&Senha=" & senha))
+        Assert.Equal(fotos + 1, Log().Count(Function(l) l.Contains("/UploadFotoMChat.php")))
     End Sub
 End Class
