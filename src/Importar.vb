@@ -41,8 +41,12 @@ Public Class Importar
                         If Usuarios.Count > 7 Then
                             Tela.Bloqueios = Usuarios(7)
                         End If
-                        ' Waits up to 2000 ms and overwrites any existing photo file.
-                        My.Computer.Network.DownloadFile("https://chatservice.example/Logados_Fotos/" & Usuarios(0) & ".jpg", Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", "", "", False, 2000, True)
+                        ' Waits up to 2000 ms and overwrites any existing photo file; an account without
+                        ' a photo on the server is imported all the same.
+                        Try
+                            My.Computer.Network.DownloadFile("https://chatservice.example/Logados_Fotos/" & Usuarios(0) & ".jpg", Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", "", "", False, 2000, True)
+                        Catch ex As Net.WebException
+                        End Try
                         ' The whole raw reply, not the parsed fields, is passed through
                         ' Configs.Cryptos and replaces the existing configuracoes.dad.
                         dadosUser = Configs.Cryptos(dadosUser)

@@ -625,7 +625,11 @@ Public Class Tela
             If My.Computer.FileSystem.FileExists(Diretorio + "\Bibliotecas\" + ID.ToString() + ".jpg") Then
                 My.Computer.FileSystem.DeleteFile(Diretorio + "\Bibliotecas\" + ID.ToString() + ".jpg")
             End If
-            My.Computer.Network.DownloadFile("http://chatserver.example/Logados_Fotos/" & ID.ToString() & ".jpg", Diretorio + "\Bibliotecas\" + ID.ToString + ".jpg")
+            Try
+                My.Computer.Network.DownloadFile("http://chatserver.example/Logados_Fotos/" & ID.ToString() & ".jpg", Diretorio + "\Bibliotecas\" + ID.ToString + ".jpg")
+            Catch ex As Net.WebException
+                ' An account without a photo on the server is imported all the same.
+            End Try
         Else
             MessageBox.Show("Arquivo com dados Invalidos ou Corrompido", "Falha")
         End If

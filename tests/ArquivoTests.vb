@@ -54,5 +54,13 @@ Public Class ArquivoTests
         Assert.Equal({id, "Caio", senha}, Ler(Function() {Forms.Tela.ID.ToString(), Forms.Tela.Nome, Forms.Tela.Senha}))
         Assert.Equal(File.ReadAllText(origem), File.ReadAllText(Config))
         Assert.Equal(File.ReadAllBytes(foto), File.ReadAllBytes(Path.Combine(Biblioteca, id & ".jpg")))
+
+        ' An account without a photo on the server.
+        Dim semFoto As String = NovaConta("Dani", email, senha)
+        Run(Sub()
+                File.WriteAllText(origem, Forms.Configs.Cryptos(semFoto & "||Dani||" & email & "||03/03/1993||Feminino||Amizade%%||" & senha & "||"))
+                Confirmar(Forms.Tela.ImportarFileDialog1, origem)
+            End Sub)
+        Assert.Equal({semFoto, "Dani"}, Ler(Function() {Forms.Tela.ID.ToString(), Forms.Tela.Nome}))
     End Sub
 End Class

@@ -44,6 +44,17 @@ Public Class DialogosTests
         Assert.Equal({id, email, senha}, Ler(Function() {Forms.Tela.ID.ToString(), Forms.Tela.Email, Forms.Tela.Senha}))
         Assert.Equal(id & "||Eva||" & email & "||03/03/1993||Feminino||Amizade%%||" & senha & "||", Forms.Configs.DeCryptos(File.ReadAllText(Path.Combine(Biblioteca, "configuracoes.dad"))))
         Assert.Equal(File.ReadAllBytes(foto), File.ReadAllBytes(Path.Combine(Biblioteca, id & ".jpg")))
+
+        ' An account without a photo on the server.
+        Dim semFoto As String = NovaConta("Ely", email, senha)
+        Run(Sub()
+                Forms.Importar.Show()
+                Forms.Importar.Email.Text = email
+                Forms.Importar.Senha.Text = senha
+                Forms.Importar.BTImportarDadosConta.PerformClick()
+            End Sub)
+        Assert.Equal({"Dados Recuperados|Dados Recuperados com Sucesso"}, Mensagens)
+        Assert.StartsWith(semFoto & "||Ely||", Forms.Configs.DeCryptos(File.ReadAllText(Path.Combine(Biblioteca, "configuracoes.dad"))))
     End Sub
 
     <Fact>
