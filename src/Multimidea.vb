@@ -42,7 +42,7 @@ Public Class Multimidea
             PictureBox1.Location = New Point(x, x2)
             PictureBox1.Size = New Size(100, 100)
             ' Sounds have no picture, so a fixed audio icon stands in for them.
-            If Textos.Text.Contains(".wav") Then
+            If Textos.Text.ToLower().Contains(".wav") Then
                 Dim icone As New IO.FileStream(Tela.Diretorio & "\imagens\audio-x-wav.png", IO.FileMode.Open)
                 PictureBox1.Image = New Bitmap(Image.FromStream(icone))
                 icone.Close()
@@ -71,6 +71,7 @@ Public Class Multimidea
         Dim x As Bitmap = Image.FromFile(caminho)
         Dim y As New Bitmap(100, 100)
         y = x.GetThumbnailImage(y.Width, y.Height, Nothing, Nothing)
+        x.Dispose()
         Return y
     End Function
 
@@ -87,7 +88,7 @@ Public Class Multimidea
         Dim DocHTML As HtmlDocument
         DocHTML = Tela.ChatTela.Document
         ' The chat page must contain elements with the ids MultiMCopia and MultimidiaX.
-        If MM.Contains(".wav") Then
+        If MM.ToLower().Contains(".wav") Then
             DocHTML.GetElementById("MultiMCopia").SetAttribute("SRC", Tela.Diretorio & "\imagens\audio-x-wav.png")
         Else
             DocHTML.GetElementById("MultiMCopia").SetAttribute("SRC", Tela.Diretorio & "\Bibliotecas\" & MM)

@@ -61,6 +61,7 @@ Public Class Tela
             Configs.Show()
         End If
 
+        TimerPubli.Interval = TempoPubli * 1000
         Try
             Dim DadosTela As String = wc.RequestDadosWeb("http://chatserver.example/DonTela.multi")
             If DadosTela.Length > 10 Then
@@ -69,7 +70,7 @@ Public Class Tela
                 Me.ChatTela.DocumentText = DadosQuebrado(1)
                 Dim Publicidade As String = DadosQuebrado(2)
                 If Publicidade.Length > 10 Then
-                    Me.Publicidade = Split(Publicidade, Chr(10))
+                    Me.Publicidade = Publicidade.Split(New Char() {Chr(10)}, StringSplitOptions.RemoveEmptyEntries)
                     TimerPubli.Interval = (TempoPubli / Me.Publicidade.Count() + 60) * 1000
                 End If
             End If
@@ -77,7 +78,6 @@ Public Class Tela
             MessageBox.Show("Falha de Conexão com a Internet" & vbNewLine & "Verifique sua conexão e tente novamente")
             Me.Close()
         End Try
-        TimerPubli.Interval = TempoPubli * 1000
     End Sub
     Function Calcula_Idade(ByVal datana As String) As Integer
         Dim dtnasc As Date = Convert.ToDateTime(datana)
