@@ -153,7 +153,7 @@ Public Class Configs
     End Sub
 
     Private Sub CheckBox9_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox9.CheckedChanged
-        If Tela.Calcula_Idade(Nascimento.Text) < 18 And CheckBox9.Checked = True Then
+        If (Not IsDate(Nascimento.Text) OrElse Tela.Calcula_Idade(Nascimento.Text) < 18) And CheckBox9.Checked = True Then
             MessageBox.Show("Somente para Maiores de 18 anos, pois pederá exibir cenas e imagens de sexo")
             CheckBox9.Checked = False
         End If

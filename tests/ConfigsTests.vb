@@ -18,10 +18,12 @@ Public Class ConfigsTests
 
     <Fact>
     Public Sub ConteudoAdultoSoParaMaioresDe18()
-        Dim menor, maior As Boolean
+        Dim semData, menor, maior As Boolean
         Run(Sub()
                 Dim c As WindowsMulti1.Configs = Forms.Configs
                 c.Show()
+                c.CheckBox9.Checked = True
+                semData = c.CheckBox9.Checked
                 c.Nascimento.Text = Date.Today.AddYears(-17).ToString("dd/MM/yyyy")
                 c.CheckBox9.Checked = True
                 menor = c.CheckBox9.Checked
@@ -30,9 +32,9 @@ Public Class ConfigsTests
                 maior = c.CheckBox9.Checked
                 c.Close()
             End Sub)
-        Assert.False(menor)
+        Assert.False(semData Or menor)
         Assert.True(maior)
-        Assert.Single(Mensagens, Function(m) m.Contains("Somente para Maiores de 18 anos"))
+        Assert.Equal(2, Mensagens.Where(Function(m) m.Contains("Somente para Maiores de 18 anos")).Count())
     End Sub
     <Fact>
     Public Sub RegistraComFotoEDepoisAlteraONome()
