@@ -7,7 +7,7 @@ Public Class BloqDen
 
     Private wa As Web = New Web
 
-    Private Sub Bloqueios_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub BloqDen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         Dim ut As String = "https://chat.example/UsuariosMChatI.php?ID" + "=" & Tela.ID
         BloqueiosNav.Navigate(ut)

@@ -13,7 +13,7 @@ Public Class Multimidea
         Me.Controls.Add(Panel1)
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Multimidea_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A failing step is skipped, so a file that cannot be read still gets its label and an
         ' empty box.
         On Error Resume Next

@@ -42,7 +42,7 @@ Public Class Tela
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Tela_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If My.Computer.FileSystem.FileExists(Diretorio + "\Bibliotecas\configuracoes.dad") Then
             Dim DadosConf As String = My.Computer.FileSystem.ReadAllText(Diretorio + "\Bibliotecas\configuracoes.dad")
             DadosConf = Configs.DeCryptos(DadosConf)
@@ -97,7 +97,7 @@ Public Class Tela
         Configs.Show()
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerChat.Tick
+    Private Sub TimerChat_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerChat.Tick
         Try
             Dim DadosChat As String = wc.RequestDadosWeb("http://chatserver.example/PaPoChat.multi")
             CarregaMensagens(DadosChat)
