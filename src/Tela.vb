@@ -140,7 +140,7 @@ Public Class Tela
                                 ApagaIDOnline(DadosMen(1))
                             End If
                         Else
-                            If (ID.ToString() = DadosMen(1)) Or (Array.FindIndex(ParaMen, AddressOf buscaX) > -1) Or (ParaMen.Contains(ID.ToString())) Then
+                            If (ID.ToString() = DadosMen(1)) Or (Array.FindIndex(ParaMen, AddressOf EstaConectado) > -1) Or (ParaMen.Contains(ID.ToString())) Then
                                 Incluir_Mensagem(DadosMen(4))
                                 If DadosMen(3) <> "" Then
                                     Incluir_Comando(DadosMen(3))
@@ -154,7 +154,7 @@ Public Class Tela
         End If
 
     End Sub
-    Function buscaX(ByVal p As String) As Boolean
+    Function EstaConectado(ByVal p As String) As Boolean
         Dim Achou As Integer = 0
         For Each ConU As String In UConectados
             If ConU = p Then
@@ -170,25 +170,25 @@ Public Class Tela
 
     Sub Incluir_Mensagem(ByRef Mensagem As String)
         Dim Doc As HtmlDocument = Me.ChatTela.Document
-        Dim txtData As HtmlElement = Doc.CreateElement("DIV")
-        txtData.SetAttribute("CLASS", "Mensagem")
-        txtData.InnerHtml = Net.WebUtility.HtmlEncode(Mensagem)
+        Dim Elemento As HtmlElement = Doc.CreateElement("DIV")
+        Elemento.SetAttribute("CLASS", "Mensagem")
+        Elemento.InnerHtml = Net.WebUtility.HtmlEncode(Mensagem)
         Dim ParaPost As Integer = InStr(Mensagem, "[")
         Dim ParaPost2 As Integer = InStr(Mensagem, "]") - ParaPost
         If ParaPost > 0 And ParaPost2 > 0 Then
             Dim Post2Zero As String = Mensagem.Substring(ParaPost, ParaPost2 - 1)
             Mensagem = Mensagem.Remove(ParaPost - 1, ParaPost2 + 1)
-            txtData.InnerHtml = Net.WebUtility.HtmlEncode(Mensagem)
+            Elemento.InnerHtml = Net.WebUtility.HtmlEncode(Mensagem)
             If Post2Zero.ToLower() Like "*.gif" Or Post2Zero.ToLower() Like "*.jpg" Then
                 Dim txtArquivo As HtmlElement = Doc.CreateElement("IMG")
                 txtArquivo.SetAttribute("CLASS", "Comando")
                 txtArquivo.SetAttribute("HSPACE", "6")
                 txtArquivo.SetAttribute("SRC", Post2Zero)
-                txtData.AppendChild(txtArquivo)
+                Elemento.AppendChild(txtArquivo)
             End If
         End If
-        Dim txtBirthDate As HtmlElement = Doc.GetElementById("Tela")
-        txtBirthDate.AppendChild(txtData)
+        Dim Area As HtmlElement = Doc.GetElementById("Tela")
+        Area.AppendChild(Elemento)
         Doc = Nothing
 
     End Sub
@@ -197,11 +197,11 @@ Public Class Tela
         Dim Doc As HtmlDocument = Me.ChatTela.Document
         Dim ArqLer As String
         If Comando.ToLower().IndexOf(".gif") > 0 Or Comando.ToLower().IndexOf(".jpg") > 0 Then
-            Dim txtData As HtmlElement = Doc.CreateElement("IMG")
-            txtData.SetAttribute("CLASS", "Comando")
-            txtData.SetAttribute("SRC", Diretorio + "\Bibliotecas\" + Comando.Trim())
-            Dim txtBirthDate As HtmlElement = Doc.GetElementById("Tela")
-            txtBirthDate.AppendChild(txtData)
+            Dim Elemento As HtmlElement = Doc.CreateElement("IMG")
+            Elemento.SetAttribute("CLASS", "Comando")
+            Elemento.SetAttribute("SRC", Diretorio + "\Bibliotecas\" + Comando.Trim())
+            Dim Area As HtmlElement = Doc.GetElementById("Tela")
+            Area.AppendChild(Elemento)
         ElseIf Comando.ToLower().IndexOf(".wav") > 0 Then
             ArqLer = Diretorio + "\Bibliotecas\" + Comando.Trim()
             Sound.playSound(ArqLer)
@@ -211,17 +211,17 @@ Public Class Tela
     Sub Soma_Logado(ByVal CID As String, ByVal CNome As String)
         Dim SomaOnline As String = ""
         Dim Doc As HtmlDocument = Me.ChatTela.Document
-        Dim txtData As HtmlElement = Doc.CreateElement("IMG")
-        txtData.Name = CID
-        txtData.Id = CID
-        txtData.SetAttribute("SRC", "http://chatserver.example/Logados_Fotos/" & CID & ".jpg")
-        txtData.SetAttribute("TITLE", CNome)
-        txtData.SetAttribute("HSPACE", "6")
-        txtData.SetAttribute("VSPACE", "6")
-        txtData.SetAttribute("WIDTH", "64")
-        txtData.SetAttribute("HEIGHT", "64")
-        Dim txtBirthDate As HtmlElement = Doc.GetElementById("Online")
-        txtBirthDate.AppendChild(txtData)
+        Dim Elemento As HtmlElement = Doc.CreateElement("IMG")
+        Elemento.Name = CID
+        Elemento.Id = CID
+        Elemento.SetAttribute("SRC", "http://chatserver.example/Logados_Fotos/" & CID & ".jpg")
+        Elemento.SetAttribute("TITLE", CNome)
+        Elemento.SetAttribute("HSPACE", "6")
+        Elemento.SetAttribute("VSPACE", "6")
+        Elemento.SetAttribute("WIDTH", "64")
+        Elemento.SetAttribute("HEIGHT", "64")
+        Dim Area As HtmlElement = Doc.GetElementById("Online")
+        Area.AppendChild(Elemento)
 
         For Each Dado As HtmlElement In Doc.GetElementById("Online").GetElementsByTagName("IMG")
             If Not SomaOnline = "" Then
@@ -400,8 +400,8 @@ Public Class Tela
                 txtPubli.AppendChild(BnrPubli)
         End Select
         div.AppendChild(txtPubli)
-        Dim txtBirthDate As HtmlElement = Doc.GetElementById("Tela")
-        txtBirthDate.AppendChild(div)
+        Dim Area As HtmlElement = Doc.GetElementById("Tela")
+        Area.AppendChild(div)
         Doc = Nothing
 
     End Sub
@@ -464,19 +464,19 @@ Public Class Tela
                 If DadosMen.Count() > 2 Then
                     Dim ParaMen() As String = Split(DadosMen(6), "%%")
                     Dim Doc As HtmlDocument = UOnline.Document
-                    Dim txtData As HtmlElement = Doc.CreateElement("IMG")
-                    txtData.Name = DadosMen(0)
-                    txtData.Id = DadosMen(0)
-                    txtData.SetAttribute("SRC", "http://chatserver.example/Logados_Fotos/" & DadosMen(0) & ".jpg")
-                    txtData.SetAttribute("ALT", DadosMen(6))
-                    txtData.SetAttribute("TITLE", DadosMen(2))
-                    txtData.SetAttribute("CLASS", DadosMen(5))
-                    txtData.SetAttribute("HSPACE", "6")
-                    txtData.SetAttribute("VSPACE", "6")
-                    txtData.SetAttribute("WIDTH", "64")
-                    txtData.SetAttribute("HEIGHT", "64")
-                    Dim txtBirthDate As HtmlElement = Doc.GetElementById("Uonline")
-                    txtBirthDate.AppendChild(txtData)
+                    Dim Elemento As HtmlElement = Doc.CreateElement("IMG")
+                    Elemento.Name = DadosMen(0)
+                    Elemento.Id = DadosMen(0)
+                    Elemento.SetAttribute("SRC", "http://chatserver.example/Logados_Fotos/" & DadosMen(0) & ".jpg")
+                    Elemento.SetAttribute("ALT", DadosMen(6))
+                    Elemento.SetAttribute("TITLE", DadosMen(2))
+                    Elemento.SetAttribute("CLASS", DadosMen(5))
+                    Elemento.SetAttribute("HSPACE", "6")
+                    Elemento.SetAttribute("VSPACE", "6")
+                    Elemento.SetAttribute("WIDTH", "64")
+                    Elemento.SetAttribute("HEIGHT", "64")
+                    Dim Area As HtmlElement = Doc.GetElementById("Uonline")
+                    Area.AppendChild(Elemento)
                     Doc = Nothing
                 End If
             Next
@@ -494,19 +494,19 @@ Public Class Tela
         If DadosMen.Count() > 2 Then
             Dim ParaMen() As String = Split(DadosMen(3), "%%")
             Dim Doc As HtmlDocument = UOnline.Document
-            Dim txtData As HtmlElement = Doc.CreateElement("IMG")
-            txtData.Name = CID
-            txtData.Id = CID
-            txtData.SetAttribute("SRC", "http://chatserver.example/Logados_Fotos/" & CID & ".jpg")
-            txtData.SetAttribute("ALT", DadosMen(3))
-            txtData.SetAttribute("TITLE", DadosMen(0))
-            txtData.SetAttribute("CLASS", DadosMen(2))
-            txtData.SetAttribute("HSPACE", "6")
-            txtData.SetAttribute("VSPACE", "6")
-            txtData.SetAttribute("WIDTH", "64")
-            txtData.SetAttribute("HEIGHT", "64")
-            Dim txtBirthDate As HtmlElement = Doc.GetElementById("Uonline")
-            txtBirthDate.AppendChild(txtData)
+            Dim Elemento As HtmlElement = Doc.CreateElement("IMG")
+            Elemento.Name = CID
+            Elemento.Id = CID
+            Elemento.SetAttribute("SRC", "http://chatserver.example/Logados_Fotos/" & CID & ".jpg")
+            Elemento.SetAttribute("ALT", DadosMen(3))
+            Elemento.SetAttribute("TITLE", DadosMen(0))
+            Elemento.SetAttribute("CLASS", DadosMen(2))
+            Elemento.SetAttribute("HSPACE", "6")
+            Elemento.SetAttribute("VSPACE", "6")
+            Elemento.SetAttribute("WIDTH", "64")
+            Elemento.SetAttribute("HEIGHT", "64")
+            Dim Area As HtmlElement = Doc.GetElementById("Uonline")
+            Area.AppendChild(Elemento)
             Doc = Nothing
         End If
     End Sub
@@ -597,8 +597,8 @@ Public Class Tela
     End Sub
 
     Private Sub ExportarFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ExportarFileDialog1.FileOk
-        Dim dadosNascon As String = My.Computer.FileSystem.ReadAllText(Diretorio + "\Bibliotecas\configuracoes.dad")
-        My.Computer.FileSystem.WriteAllText(Me.ExportarFileDialog1.FileName, dadosNascon, False)
+        Dim DadosConf As String = My.Computer.FileSystem.ReadAllText(Diretorio + "\Bibliotecas\configuracoes.dad")
+        My.Computer.FileSystem.WriteAllText(Me.ExportarFileDialog1.FileName, DadosConf, False)
     End Sub
 
     Private Sub ImportarDadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarDadosToolStripMenuItem.Click
@@ -608,11 +608,11 @@ Public Class Tela
     End Sub
 
     Private Sub ImportarFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ImportarFileDialog1.FileOk
-        Dim dadosNascon As String = My.Computer.FileSystem.ReadAllText(Me.ImportarFileDialog1.FileName)
-        If dadosNascon.Length > 60 And dadosNascon.Contains("051") Then
-            My.Computer.FileSystem.WriteAllText(Diretorio + "\Bibliotecas\configuracoes.dad", dadosNascon, False)
-            dadosNascon = Configs.DeCryptos(dadosNascon)
-            Dim DC() As String = Split(dadosNascon, "||", 8)
+        Dim DadosConf As String = My.Computer.FileSystem.ReadAllText(Me.ImportarFileDialog1.FileName)
+        If DadosConf.Length > 60 And DadosConf.Contains("051") Then
+            My.Computer.FileSystem.WriteAllText(Diretorio + "\Bibliotecas\configuracoes.dad", DadosConf, False)
+            DadosConf = Configs.DeCryptos(DadosConf)
+            Dim DC() As String = Split(DadosConf, "||", 8)
             ID = DC(0)
             Nome = DC(1)
             Email = DC(2)
