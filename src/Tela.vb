@@ -307,7 +307,7 @@ Public Class Tela
     End Sub
 
     Private Sub ChatTela_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles ChatTela.DocumentCompleted
-        If Me.ChatTela.ReadyState.ToString = "Complete" And UConectados.Count() > 0 Then
+        If Me.ChatTela.ReadyState = WebBrowserReadyState.Complete And UConectados.Count() > 0 Then
             Dim EsteDoc As HtmlDocument = Me.ChatTela.Document
             If EsteDoc.GetElementById("Usuario").GetAttribute("value") = "" Then
                 EsteDoc.GetElementById("Usuario").SetAttribute("value", ID)
@@ -406,7 +406,7 @@ Public Class Tela
 
     End Sub
     Private Sub UOnline_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles UOnline.DocumentCompleted
-        If UOnline.ReadyState.ToString() = "Complete" Then
+        If UOnline.ReadyState = WebBrowserReadyState.Complete Then
             Dim EsteDoc As HtmlDocument
             EsteDoc = UOnline.Document
             AddHandler EsteDoc.Body.MouseDown, AddressOf UOnline_MouseDown
@@ -462,7 +462,6 @@ Public Class Tela
             For Each LinhaMens As String In LinhasMens
                 Dim DadosMen() As String = Split(LinhaMens, "||")
                 If DadosMen.Count() > 2 Then
-                    Dim ParaMen() As String = Split(DadosMen(6), "%%")
                     Dim Doc As HtmlDocument = UOnline.Document
                     Dim Elemento As HtmlElement = Doc.CreateElement("IMG")
                     Elemento.Name = DadosMen(0)
@@ -492,7 +491,6 @@ Public Class Tela
     Private Sub AdicionaIDOnline(ByVal CID As String, ByVal DadosU As String)
         Dim DadosMen() As String = Split(DadosU, "[[")
         If DadosMen.Count() > 2 Then
-            Dim ParaMen() As String = Split(DadosMen(3), "%%")
             Dim Doc As HtmlDocument = UOnline.Document
             Dim Elemento As HtmlElement = Doc.CreateElement("IMG")
             Elemento.Name = CID
@@ -635,15 +633,11 @@ Public Class Tela
         End If
     End Sub
     Private Sub CriaCodCon()
-        Dim DigitosCod As String = ""
         Dim CodigoCon As String = ""
-        Dim Segundos As Integer = 0
         Dim DigitosMax As Integer = 2
         For Index As Integer = 0 To DigitosMax
-            Dim codLetra As Integer = Asc(Nome.PadRight(3).Substring(Segundos, 1))
-            DigitosCod = codLetra.ToString()
-            CodigoCon += DigitosCod.PadLeft(3, "0"c)
-            Segundos += 1
+            Dim codLetra As Integer = Asc(Nome.PadRight(3).Substring(Index, 1))
+            CodigoCon += codLetra.ToString().PadLeft(3, "0"c)
         Next
         CodCon = CLng(CodigoCon) * ID
     End Sub
