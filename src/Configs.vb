@@ -131,8 +131,8 @@ Public Class Configs
         If ObjetoS = "Imagem" Then
             PictureBox2.Load(Carregar.FileName)
             Dim oldB As New Bitmap(PictureBox2.Image)
-            Dim WidthZoom1 As Single = Single.Parse(Me.PictureBox1.Width / Me.PictureBox2.Width)
-            Dim HeightZoom1 As Single = Single.Parse(Me.PictureBox1.Height / Me.PictureBox2.Height)
+            Dim WidthZoom1 As Single = Me.PictureBox1.Width / Me.PictureBox2.Width
+            Dim HeightZoom1 As Single = Me.PictureBox1.Height / Me.PictureBox2.Height
             Dim newB As New Bitmap(CInt(PictureBox2.Width * WidthZoom1), CInt(PictureBox2.Height * HeightZoom1))
             Dim g As Graphics = Graphics.FromImage(newB)
             g.DrawImage(oldB, 0, 0, newB.Width + 1, newB.Height + 1)
