@@ -20,26 +20,25 @@ Public Class Multimidea
         list = New ArrayList
         listN = New ArrayList
         Dim d As New IO.DirectoryInfo(Tela.Diretorio & "\Bibliotecas\" & Tela.MultiDir)
-        Dim arrayX As String()
-        ReDim arrayX(4)
+        Dim Extensoes As String()
         ' Files are grouped on screen in this extension order.
-        arrayX = New String() {"*.jpeg", "*.jpg", "*.gif", "*.wav", "*.ico"}
-        For Each fileX As String In arrayX
-            Dim i2 As IO.FileInfo() = d.GetFiles(fileX)
-            For Each dx As IO.FileInfo In i2
-                list.Add(dx.FullName)
-                listN.Add(dx.Name)
+        Extensoes = New String() {"*.jpeg", "*.jpg", "*.gif", "*.wav", "*.ico"}
+        For Each Extensao As String In Extensoes
+            Dim Arquivos As IO.FileInfo() = d.GetFiles(Extensao)
+            For Each Arquivo As IO.FileInfo In Arquivos
+                list.Add(Arquivo.FullName)
+                listN.Add(Arquivo.Name)
             Next
         Next
         Dim x As Integer = 0
-        Dim x2 As Integer = 0
+        Dim y As Integer = 0
         For i = 0 To list.Count - 1
 
             Dim Textos As New Label
-            Textos.Location = New Point(x, x2 + 102)
+            Textos.Location = New Point(x, y + 102)
             Textos.Text = listN(i).ToString
             Dim PictureBox1 As New PictureBox
-            PictureBox1.Location = New Point(x, x2)
+            PictureBox1.Location = New Point(x, y)
             PictureBox1.Size = New Size(100, 100)
             ' Sounds have no picture, so a fixed audio icon stands in for them.
             If Textos.Text.ToLower().Contains(".wav") Then
@@ -61,7 +60,7 @@ Public Class Multimidea
             x = x + 105
             If x > 600 Then
                 x = 0
-                x2 = x2 + 105
+                y = y + 105
             End If
 
         Next
@@ -69,8 +68,7 @@ Public Class Multimidea
 
     Private Function Thumbnail(ByVal caminho As String) As Bitmap
         Dim x As Bitmap = Image.FromFile(caminho)
-        Dim y As New Bitmap(100, 100)
-        y = x.GetThumbnailImage(y.Width, y.Height, Nothing, Nothing)
+        Dim y As Bitmap = x.GetThumbnailImage(100, 100, Nothing, Nothing)
         x.Dispose()
         Return y
     End Function
