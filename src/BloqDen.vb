@@ -9,23 +9,22 @@ Public Class BloqDen
 
     Private Sub BloqDen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
-        Dim ut As String = "https://chat.example/UsuariosMChatI.php?ID" + "=" & Tela.ID
-        BloqueiosNav.Navigate(ut)
+        BloqueiosNav.Navigate("https://chat.example/UsuariosMChatI.php?ID=" & Tela.ID)
     End Sub
 
     Private Sub BloqueiosNav_MouseDown(sender As System.Object, e As HtmlElementEventArgs)
         On Error Resume Next
         If e.MouseButtonsPressed = MouseButtons.Left Then
-            Dim sr As HtmlElement = BloqueiosNav.Document.GetElementFromPoint(e.ClientMousePosition)
-            Dim dest As String = sr.GetAttribute("usu")
-            Dim users As String = sr.GetAttribute("nome")
-            Dim src As HtmlElement = BloqueiosNav.Document.GetElementById(dest)
+            Dim ele As HtmlElement = BloqueiosNav.Document.GetElementFromPoint(e.ClientMousePosition)
+            Dim dest As String = ele.GetAttribute("usu")
+            Dim nome As String = ele.GetAttribute("nome")
+            Dim foto As HtmlElement = BloqueiosNav.Document.GetElementById(dest)
             Dim dd As Double = dest
             If dd < 1 Then
                 Exit Sub
             End If
             If FBloquear.Checked = True And Tela.Bloqueios.IndexOf("'" & dest & "'") = -1 Then
-                src.Style = EstiloBlq
+                foto.Style = EstiloBlq
                 If Tela.Bloqueios.Length > 2 Then
                     Tela.Bloqueios += ","
                 End If
@@ -34,18 +33,18 @@ Public Class BloqDen
             Else
                 If FDesbloquear.Checked = True Then
                     If Tela.Bloqueios.IndexOf("'" & dest & "'") > -1 Then
-                        src.Style = ""
+                        foto.Style = ""
                         Tela.Bloqueios = Tela.Bloqueios.Replace("," & "'" & dest & "'", "")
                         Tela.Bloqueios = Tela.Bloqueios.Replace("'" & dest & "'" & ",", "")
                         Tela.Bloqueios = Tela.Bloqueios.Replace("'" & dest & "'", "")
                         GravarAlts()
                     Else
-                        MessageBox.Show("O Usuário " & users & " já se encontra desbloqueado")
+                        MessageBox.Show("O Usuário " & nome & " já se encontra desbloqueado")
                     End If
                 Else
                     If FDenunciar.Checked = True Then
-                        Denunciar.PictureBox1.LoadAsync(sr.GetAttribute("src"))
-                        Denunciar.Nome.Text = users
+                        Denunciar.PictureBox1.LoadAsync(ele.GetAttribute("src"))
+                        Denunciar.Nome.Text = nome
                         Denunciar.destino = dest
                         Me.TopMost = False
                         Denunciar.Show()
@@ -65,19 +64,19 @@ Public Class BloqDen
     End Sub
 
     Private Sub GravarAlts()
-        Dim Dads As String = Tela.ID & "||" & Tela.Nome & "||" & Tela.Email & "||" & Tela.Nascimento & "||" & Tela.Sexo & "||" & Tela.Interesses & "||" & Tela.Senha & "||" & Tela.Bloqueios
+        Dim Dados As String = Tela.ID & "||" & Tela.Nome & "||" & Tela.Email & "||" & Tela.Nascimento & "||" & Tela.Sexo & "||" & Tela.Interesses & "||" & Tela.Senha & "||" & Tela.Bloqueios
 
-        Dim str As String = "ID=" & Tela.ID & "&Nome=" & Uri.EscapeDataString(Tela.Nome) & "&Email=" & Uri.EscapeDataString(Tela.Email) & "&Senha=" & Uri.EscapeDataString(Tela.Senha) & "&Nascimento=" & Tela.Nascimento & "&Sexo=" & Tela.Sexo
-        str += ("&Interesses=" & Uri.EscapeDataString(Tela.Interesses) & "&Bloqueios=" & Tela.Bloqueios)
+        Dim Params As String = "ID=" & Tela.ID & "&Nome=" & Uri.EscapeDataString(Tela.Nome) & "&Email=" & Uri.EscapeDataString(Tela.Email) & "&Senha=" & Uri.EscapeDataString(Tela.Senha) & "&Nascimento=" & Tela.Nascimento & "&Sexo=" & Tela.Sexo
+        Params += ("&Interesses=" & Uri.EscapeDataString(Tela.Interesses) & "&Bloqueios=" & Tela.Bloqueios)
 
-        Dim tex As String = wa.PostDadosWeb("https://chat.example/AlteraMChat.php", str)
-        If tex = "OK" Then
-            Dads = Cryptos(Dads)
-            My.Computer.FileSystem.WriteAllText(Tela.Diretorio + "\Bibliotecas\configuracoes.dad", Dads, False)
-            MessageBox.Show("Dados de Bloqueios alterados com Sucesso" & vbCrLf + tex, "Dados Alterados")
+        Dim Resultado As String = wa.PostDadosWeb("https://chat.example/AlteraMChat.php", Params)
+        If Resultado = "OK" Then
+            Dados = Cryptos(Dados)
+            My.Computer.FileSystem.WriteAllText(Tela.Diretorio + "\Bibliotecas\configuracoes.dad", Dados, False)
+            MessageBox.Show("Dados de Bloqueios alterados com Sucesso" & vbCrLf + Resultado, "Dados Alterados")
             Tela.AtualizaUsuMensOFF()
         Else
-            MessageBox.Show("Falha ao tentar alterar os dados de Bloqueios" + vbCrLf + "Favor tentar mais tarde" + vbCrLf + tex, "ERRO")
+            MessageBox.Show("Falha ao tentar alterar os dados de Bloqueios" + vbCrLf + "Favor tentar mais tarde" + vbCrLf + Resultado, "ERRO")
         End If
     End Sub
 
