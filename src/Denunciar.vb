@@ -37,14 +37,14 @@ Public Class Denunciar
         End If
         Dim post As String = "Origem=" & Tela.ID & "&Nome=" & Uri.EscapeDataString(Tela.Nome) & "&Descricao=" & Uri.EscapeDataString(Descricao.Text) & "&CSE=" & Tela.CodCon
         post &= "&Destino=" & destino & "&Tipos=" & tipo
-        Dim x As String = wa.PostDadosWeb("https://servidor.example/multimensDEN12532.php", post)
+        Dim Resultado As String = wa.PostDadosWeb("https://servidor.example/multimensDEN12532.php", post)
         ' Option Compare Text makes this comparison case-insensitive, so any casing of OK counts
         ' as success.
-        If x = "OK" Then
+        If Resultado = "OK" Then
             MessageBox.Show("Denúncia registrada com Sucesso" & vbCrLf & "Esta será analisada em breve!", "Denúncia Registrada")
             Close()
         Else
-            MessageBox.Show("Falha ao tentar registrar a denúncia" & vbCrLf & "Favor tentar mais tarde" & vbCrLf & x, "ERRO")
+            MessageBox.Show("Falha ao tentar registrar a denúncia" & vbCrLf & "Favor tentar mais tarde" & vbCrLf & Resultado, "ERRO")
             Close()
         End If
     End Sub

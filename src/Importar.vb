@@ -16,7 +16,7 @@ Public Class Importar
         If Email.Text <> "" And Senha.Text <> "" Then
             Dim conteudo As String
             Dim dadosUser As String
-            Dim Usuarios() As String
+            Dim Campos() As String
             conteudo = "Email=" & Uri.EscapeDataString(Email.Text) & "&Senha=" & Uri.EscapeDataString(Senha.Text)
             dadosUser = wa.PostDadosWeb("https://chatservice.example/ImportaMChat.php", conteudo)
             If dadosUser = "0" Then
@@ -28,23 +28,23 @@ Public Class Importar
                     ' The limit of 8 keeps any further "||" inside the eighth field, so Bloqueios
                     ' gets the whole rest of the reply. At least 7 fields are required; the eighth
                     ' is optional.
-                    Usuarios = Split(dadosUser, "||", 8)
-                    If Usuarios.Count > 6 Then
+                    Campos = Split(dadosUser, "||", 8)
+                    If Campos.Count > 6 Then
                         ' The first field must be numeric, or CInt raises an exception.
-                        Tela.ID = CInt(Usuarios(0))
-                        Tela.Nome = Usuarios(1)
-                        Tela.Email = Usuarios(2)
-                        Tela.Nascimento = Usuarios(3)
-                        Tela.Sexo = Usuarios(4)
-                        Tela.Interesses = Usuarios(5)
-                        Tela.Senha = Usuarios(6)
-                        If Usuarios.Count > 7 Then
-                            Tela.Bloqueios = Usuarios(7)
+                        Tela.ID = CInt(Campos(0))
+                        Tela.Nome = Campos(1)
+                        Tela.Email = Campos(2)
+                        Tela.Nascimento = Campos(3)
+                        Tela.Sexo = Campos(4)
+                        Tela.Interesses = Campos(5)
+                        Tela.Senha = Campos(6)
+                        If Campos.Count > 7 Then
+                            Tela.Bloqueios = Campos(7)
                         End If
                         ' Waits up to 2000 ms and overwrites any existing photo file; an account without
                         ' a photo on the server is imported all the same.
                         Try
-                            My.Computer.Network.DownloadFile("https://chatservice.example/Logados_Fotos/" & Usuarios(0) & ".jpg", Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", "", "", False, 2000, True)
+                            My.Computer.Network.DownloadFile("https://chatservice.example/Logados_Fotos/" & Campos(0) & ".jpg", Tela.Diretorio & "\Bibliotecas\" & Tela.ID & ".jpg", "", "", False, 2000, True)
                         Catch ex As Net.WebException
                         End Try
                         ' The whole raw reply, not the parsed fields, is passed through
