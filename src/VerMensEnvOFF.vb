@@ -8,7 +8,7 @@ Public Class VerMensEnvOFF
 
     Private Sub BTEliminarMens_Click(sender As Object, e As EventArgs) Handles BTEliminarMens.Click
         ' Caller must set MensID and Destino first; passed in that order.
-        My.Forms.Tela.DeletarMensOFF(MensID, Destino)
+        Tela.DeletarMensOFF(MensID, Destino)
         Me.Close()
     End Sub
 End Class
